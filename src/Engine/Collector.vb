@@ -1,0 +1,106 @@
+Imports System.IO
+Imports System.Runtime.Serialization
+Imports System.Runtime.Serialization.Formatters.Binary
+
+Namespace Global.VelvatorCollectorEngine
+
+    ''' <summary>
+    ''' The document root: the property groups, the items, the reports, the shown columns and the
+    ''' window settings of one collection. It is saved whole as one .col file.
+    ''' </summary>
+    <Serializable()> Public Class Collector
+
+        Private ReadOnly m_ItemPropertyGroups As New ItemPropertyGroup_List(Me)
+        Private ReadOnly m_Items As New Item_List(Me)
+        Private ReadOnly m_Reports As New Report_List(Me)
+        Private ReadOnly m_ShowProperties As New ShowProperty_List
+        Private m_IsReadOnly As Boolean
+        <NonSerialized()> Private m_BasePath As String
+
+        <NonSerialized()> Public Event OnIsReadOnlyChanged(ByVal sender As Object)
+
+        Public ReadOnly Property ItemPropertyGroups() As ItemPropertyGroup_List
+            Get
+                Return m_ItemPropertyGroups
+            End Get
+        End Property
+
+        Public ReadOnly Property Items() As Item_List
+            Get
+                Return m_Items
+            End Get
+        End Property
+
+        Public ReadOnly Property Reports() As Report_List
+            Get
+                Return m_Reports
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' The property columns of the item list, in their order.
+        ''' </summary>
+        Public ReadOnly Property ShowProperties() As ShowProperty_List
+            Get
+                Return m_ShowProperties
+            End Get
+        End Property
+
+        Public Property ShowNoOfPictures() As Boolean
+
+        Public Property IsReadOnly() As Boolean
+            Get
+                Return m_IsReadOnly
+            End Get
+            Set(ByVal value As Boolean)
+                If m_IsReadOnly = value Then Exit Property
+                m_IsReadOnly = value
+                RaiseEvent OnIsReadOnlyChanged(Me)
+            End Set
+        End Property
+
+        Public Property UI_ColorA() As Color = SystemColors.Control
+        Public Property UI_ColorB() As Color = SystemColors.Window
+        Public Property UI_ColorBack() As Color = SystemColors.AppWorkspace
+        Public Property UI_SplitterDistance1() As Integer
+        Public Property UI_SplitterDistance2() As Integer
+        Public Property UI_SplitterDistance3() As Integer
+        Public Property UI_SplitterDistance4() As Integer
+        Public Property UI_Name_Width() As Integer = 200
+        Public Property UI_NoOfPictures_Width() As Integer = 60
+
+        ''' <summary>
+        ''' The folder of the file last opened or saved; Nothing for a collection never saved.
+        ''' </summary>
+        Public ReadOnly Property BasePath() As String
+            Get
+                Return m_BasePath
+            End Get
+        End Property
+
+        Public Sub Save(ByVal fileName As String)
+            Using s As New FileStream(fileName, FileMode.Create)
+                Dim f As New BinaryFormatter
+                f.Serialize(s, Me)
+            End Using
+            m_BasePath = Path.GetDirectoryName(Path.GetFullPath(fileName))
+        End Sub
+
+        ''' <summary>
+        ''' Reads a collection saved by Save; a file that holds none raises InvalidDataException.
+        ''' </summary>
+        Public Shared Function Open(ByVal fileName As String) As Collector
+            Dim c As Collector
+            Using s As New FileStream(fileName, FileMode.Open, FileAccess.Read)
+                Try
+                    Dim f As New BinaryFormatter
+                    c = DirectCast(f.Deserialize(s), Collector)
+                Catch ex As Exception When TypeOf ex Is SerializationException OrElse TypeOf ex Is InvalidCastException
+                    Throw New InvalidDataException(String.Format("{0} is not a collector file.", fileName), ex)
+                End Try
+            End Using
+            c.m_BasePath = Path.GetDirectoryName(Path.GetFullPath(fileName))
+            Return c
+        End Function
+    End Class
+End Namespace

@@ -1,0 +1,112 @@
+Imports VelvatorCollectorEngine
+
+''' <summary>
+''' The main window: holds the current collection, opens and saves it as a .col file, and opens
+''' the windows that work on it.
+''' </summary>
+Public Class Form_Main
+
+    Private m_Collector As Collector
+    Private m_FileName As String
+
+    Public Sub New()
+        InitializeComponent()
+        OurCollector = New Collector
+    End Sub
+
+    ''' <summary>
+    ''' The open windows belong to the collection they were opened with, so a new one closes them.
+    ''' </summary>
+    Public Property OurCollector() As Collector
+        Get
+            Return m_Collector
+        End Get
+        Set(ByVal value As Collector)
+            For Each f As Form In Me.MdiChildren
+                f.Close()
+            Next
+            m_Collector = value
+            ReadOnly_MenuItem.Checked = value.IsReadOnly
+            UpdateCaption()
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Opens the file as the current collection; a file that holds none raises an exception and the
+    ''' current collection stays.
+    ''' </summary>
+    Public Sub OpenFile(ByVal fileName As String)
+        OurCollector = Collector.Open(fileName)
+        m_FileName = fileName
+        UpdateCaption()
+    End Sub
+
+    Public Sub SaveFile(ByVal fileName As String)
+        m_Collector.Save(fileName)
+        m_FileName = fileName
+        UpdateCaption()
+    End Sub
+
+    Private Sub UpdateCaption()
+        If m_FileName Is Nothing Then
+            Me.Text = "SyriLin"
+        Else
+            Me.Text = "SyriLin - " & IO.Path.GetFileName(m_FileName)
+        End If
+    End Sub
+
+    Private Sub ShowError(ByVal ex As Exception)
+        MessageBox.Show(Me, ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+    End Sub
+
+    Private Sub New_MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles New_MenuItem.Click
+        m_FileName = Nothing
+        OurCollector = New Collector
+    End Sub
+
+    Private Sub Open_MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Open_MenuItem.Click
+        Using d As New OpenFileDialog
+            d.Filter = My.Resources.Form_Main_doOpen_Filtr
+            d.Title = My.Resources.Form_Main_doOpen_Title
+            If d.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+            Try
+                OpenFile(d.FileName)
+            Catch ex As Exception
+                ShowError(ex)
+            End Try
+        End Using
+    End Sub
+
+    Private Sub Save_MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Save_MenuItem.Click
+        If m_FileName Is Nothing Then
+            SaveAs_MenuItem.PerformClick()
+            Exit Sub
+        End If
+        Try
+            SaveFile(m_FileName)
+        Catch ex As Exception
+            ShowError(ex)
+        End Try
+    End Sub
+
+    Private Sub SaveAs_MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SaveAs_MenuItem.Click
+        Using d As New SaveFileDialog
+            d.Filter = My.Resources.Form_Main_doSave_Filtr
+            d.Title = My.Resources.Form_Main_doSave_Title
+            If d.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+            Try
+                SaveFile(d.FileName)
+            Catch ex As Exception
+                ShowError(ex)
+            End Try
+        End Using
+    End Sub
+
+    Private Sub ReadOnly_MenuItem_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ReadOnly_MenuItem.CheckedChanged
+        m_Collector.IsReadOnly = ReadOnly_MenuItem.Checked
+    End Sub
+
+    Private Sub Exit_MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Exit_MenuItem.Click
+        Me.Close()
+    End Sub
+End Class
