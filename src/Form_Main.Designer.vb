@@ -25,13 +25,17 @@ Partial Class Form_Main
         Me.SaveAs_MenuItem = New System.Windows.Forms.ToolStripMenuItem("Save &As...")
         Me.ReadOnly_MenuItem = New System.Windows.Forms.ToolStripMenuItem("&Read only")
         Me.Exit_MenuItem = New System.Windows.Forms.ToolStripMenuItem("E&xit")
+        Me.Windows_MenuItem = New System.Windows.Forms.ToolStripMenuItem("&Windows")
+        Me.ItemProperties_MenuItem = New System.Windows.Forms.ToolStripMenuItem("Item &properties")
         Me.MenuStrip1.SuspendLayout()
         Me.SuspendLayout()
         '
         'MenuStrip1
         '
-        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.File_MenuItem})
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.File_MenuItem, Me.Windows_MenuItem})
+        Me.MenuStrip1.MdiWindowListItem = Me.Windows_MenuItem
         Me.MenuStrip1.Name = "MenuStrip1"
+        Me.Windows_MenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ItemProperties_MenuItem})
         '
         'File_MenuItem
         '
@@ -62,4 +66,6 @@ Partial Class Form_Main
     Friend WithEvents SaveAs_MenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ReadOnly_MenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Exit_MenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Windows_MenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ItemProperties_MenuItem As System.Windows.Forms.ToolStripMenuItem
 End Class

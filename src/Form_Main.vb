@@ -106,6 +106,28 @@ Public Class Form_Main
         m_Collector.IsReadOnly = ReadOnly_MenuItem.Checked
     End Sub
 
+    ''' <summary>
+    ''' Brings the window of that kind forward, or opens one as a maximized child window.
+    ''' </summary>
+    Private Function ShowChild(Of T As {Form, New})(ByVal setCollector As Action(Of T)) As T
+        For Each f As Form In Me.MdiChildren
+            If TypeOf f Is T Then
+                f.Activate()
+                Return DirectCast(f, T)
+            End If
+        Next
+        Dim n As New T
+        n.MdiParent = Me
+        setCollector(n)
+        n.WindowState = FormWindowState.Maximized
+        n.Show()
+        Return n
+    End Function
+
+    Private Sub ItemProperties_MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ItemProperties_MenuItem.Click
+        ShowChild(Of Form_ItemProperties)(Sub(f) f.myCollector = m_Collector)
+    End Sub
+
     Private Sub Exit_MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Exit_MenuItem.Click
         Me.Close()
     End Sub

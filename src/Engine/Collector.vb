@@ -78,6 +78,25 @@ Namespace Global.VelvatorCollectorEngine
             End Get
         End Property
 
+        ''' <summary>
+        ''' Takes the values away from every item that holds them.
+        ''' </summary>
+        Friend Sub ForgetValues(ByVal values As List(Of ItemValue))
+            For Each i As Item In m_Items
+                i.Assocations.RemoveAll(Function(a) values.Contains(a.ItemValue))
+            Next
+        End Sub
+
+        ''' <summary>
+        ''' Takes a removed property's values from the items and its column from the item list.
+        ''' </summary>
+        Friend Sub ForgetProperty(ByVal prop As ItemProperty)
+            ForgetValues(prop.Values)
+            For Each sp As ShowProperty In m_ShowProperties.Where(Function(x) x.ItemProperty Is prop).ToList
+                m_ShowProperties.Remove(sp)
+            Next
+        End Sub
+
         Public Sub Save(ByVal fileName As String)
             Using s As New FileStream(fileName, FileMode.Create)
                 Dim f As New BinaryFormatter

@@ -90,7 +90,7 @@ Namespace Global.VelvatorCollectorEngine
             End Get
         End Property
 
-        Private Shared Sub AddValues(ByVal l As List(Of ItemValue), ByVal vl As ItemValue_List)
+        Friend Shared Sub AddValues(ByVal l As List(Of ItemValue), ByVal vl As ItemValue_List)
             For Each v As ItemValue In vl
                 l.Add(v)
                 AddValues(l, v.Children)

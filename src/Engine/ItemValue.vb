@@ -1,3 +1,4 @@
+Imports System.ComponentModel
 Imports System.Globalization
 
 Namespace Global.VelvatorCollectorEngine
@@ -34,7 +35,11 @@ Namespace Global.VelvatorCollectorEngine
             End Get
         End Property
 
-        Public Property Value() As Object
+        ''' <summary>
+        ''' The value in the kind of its property: a colour, a number, a date or text. Text given for
+        ''' a colour, number or date property is read as one.
+        ''' </summary>
+        <TypeConverter(GetType(ValueConverter))> Public Property Value() As Object
             Get
                 Select Case PropertyType()
                     Case ItemPropertyTypes.Color : Return ValueColor
@@ -46,6 +51,7 @@ Namespace Global.VelvatorCollectorEngine
             End Get
             Set(ByVal value As Object)
                 m_Value = value
+                If TypeOf value Is String AndAlso PropertyType() <> ItemPropertyTypes.Text Then m_Value = Me.Value
             End Set
         End Property
 
@@ -75,8 +81,10 @@ Namespace Global.VelvatorCollectorEngine
             Get
                 If TypeOf m_Value Is Color Then Return DirectCast(m_Value, Color)
                 If TypeOf m_Value Is String Then
-                    Dim c As Color = Color.FromName(DirectCast(m_Value, String))
-                    If c.IsKnownColor Then Return c
+                    Try
+                        Return ColorTranslator.FromHtml(DirectCast(m_Value, String))
+                    Catch ex As Exception
+                    End Try
                 End If
                 Return Color.FromArgb(ValueInteger)
             End Get
@@ -107,6 +115,24 @@ Namespace Global.VelvatorCollectorEngine
         Public Overrides Function ToString() As String
             Return ValueToString()
         End Function
+
+        ''' <summary>
+        ''' Shows the value in the property grid as its text and takes text back.
+        ''' </summary>
+        Private Class ValueConverter
+            Inherits TypeConverter
+
+            Public Overrides Function CanConvertFrom(ByVal context As ITypeDescriptorContext, ByVal sourceType As Type) As Boolean
+                Return sourceType Is GetType(String)
+            End Function
+            Public Overrides Function ConvertFrom(ByVal context As ITypeDescriptorContext, ByVal culture As CultureInfo, ByVal value As Object) As Object
+                Return value
+            End Function
+            Public Overrides Function ConvertTo(ByVal context As ITypeDescriptorContext, ByVal culture As CultureInfo, ByVal value As Object, ByVal destinationType As Type) As Object
+                If context IsNot Nothing AndAlso TypeOf context.Instance Is ItemValue Then Return DirectCast(context.Instance, ItemValue).ValueToString
+                Return MyBase.ConvertTo(context, culture, value, destinationType)
+            End Function
+        End Class
 
         Private Function PropertyType() As ItemPropertyTypes
             If ItemProperty Is Nothing Then Return ItemPropertyTypes.Text

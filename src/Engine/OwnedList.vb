@@ -10,9 +10,20 @@ Namespace Global.VelvatorCollectorEngine
 
         Protected MustOverride Sub Adopt(ByVal element As T)
 
+        ''' <summary>
+        ''' Called before an element leaves the list.
+        ''' </summary>
+        Protected Overridable Sub Release(ByVal element As T)
+        End Sub
+
         Protected Overrides Sub InsertItem(ByVal index As Integer, ByVal element As T)
             Adopt(element)
             MyBase.InsertItem(index, element)
+        End Sub
+
+        Protected Overrides Sub RemoveItem(ByVal index As Integer)
+            Release(Me(index))
+            MyBase.RemoveItem(index)
         End Sub
     End Class
 
@@ -26,6 +37,11 @@ Namespace Global.VelvatorCollectorEngine
         Protected Overrides Sub Adopt(ByVal element As ItemPropertyGroup)
             element.m_Collector = m_Collector
         End Sub
+        Protected Overrides Sub Release(ByVal element As ItemPropertyGroup)
+            For Each p As ItemProperty In element.Properties
+                m_Collector.ForgetProperty(p)
+            Next
+        End Sub
     End Class
 
     <Serializable()> Public Class ItemProperty_List
@@ -37,6 +53,9 @@ Namespace Global.VelvatorCollectorEngine
         End Sub
         Protected Overrides Sub Adopt(ByVal element As ItemProperty)
             element.m_Group = m_Group
+        End Sub
+        Protected Overrides Sub Release(ByVal element As ItemProperty)
+            If element.Collector IsNot Nothing Then element.Collector.ForgetProperty(element)
         End Sub
     End Class
 
@@ -55,6 +74,13 @@ Namespace Global.VelvatorCollectorEngine
         Protected Overrides Sub Adopt(ByVal element As ItemValue)
             element.m_ItemProperty = m_ItemProperty
             element.m_Parent = m_Parent
+        End Sub
+        Protected Overrides Sub Release(ByVal element As ItemValue)
+            Dim coll As Collector = element.ItemProperty.Collector
+            If coll Is Nothing Then Exit Sub
+            Dim l As New List(Of ItemValue) From {element}
+            ItemProperty.AddValues(l, element.Children)
+            coll.ForgetValues(l)
         End Sub
     End Class
 
