@@ -27,6 +27,7 @@ Partial Class Form_Main
         Me.Exit_MenuItem = New System.Windows.Forms.ToolStripMenuItem("E&xit")
         Me.Windows_MenuItem = New System.Windows.Forms.ToolStripMenuItem("&Windows")
         Me.ItemProperties_MenuItem = New System.Windows.Forms.ToolStripMenuItem("Item &properties")
+        Me.Items_MenuItem = New System.Windows.Forms.ToolStripMenuItem("&Items")
         Me.MenuStrip1.SuspendLayout()
         Me.SuspendLayout()
         '
@@ -35,7 +36,7 @@ Partial Class Form_Main
         Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.File_MenuItem, Me.Windows_MenuItem})
         Me.MenuStrip1.MdiWindowListItem = Me.Windows_MenuItem
         Me.MenuStrip1.Name = "MenuStrip1"
-        Me.Windows_MenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ItemProperties_MenuItem})
+        Me.Windows_MenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ItemProperties_MenuItem, Me.Items_MenuItem})
         '
         'File_MenuItem
         '
@@ -68,4 +69,5 @@ Partial Class Form_Main
     Friend WithEvents Exit_MenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Windows_MenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ItemProperties_MenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Items_MenuItem As System.Windows.Forms.ToolStripMenuItem
 End Class

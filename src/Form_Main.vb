@@ -128,6 +128,10 @@ Public Class Form_Main
         ShowChild(Of Form_ItemProperties)(Sub(f) f.myCollector = m_Collector)
     End Sub
 
+    Private Sub Items_MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Items_MenuItem.Click
+        ShowChild(Of Form_Items)(Sub(f) f.myCollector = m_Collector)
+    End Sub
+
     Private Sub Exit_MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Exit_MenuItem.Click
         Me.Close()
     End Sub

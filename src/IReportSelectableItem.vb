@@ -17,4 +17,9 @@ Public Interface IReportSelectableItem
     ''' </summary>
     ReadOnly Property DrawableRect() As Rectangle
 
+    ''' <summary>
+    ''' Get the report, section or report item that the property grid shows
+    ''' </summary>
+    ReadOnly Property Item() As Object
+
 End Interface

@@ -132,10 +132,10 @@ Public Class Items_Ctrl
                 Me.ListView_Items.VirtualListSize = NoOfItems
             Catch ex As ArgumentOutOfRangeException
             End Try
-            Me.ListView_Items.Clear()
             ' Columns are rebuilt with virtual mode off, and it is switched back on before any row
             ' is selected.
             Me.ListView_Items.VirtualMode = False
+            Me.ListView_Items.Clear()
             DefineColumns()
             Me.ListView_Items.VirtualMode = True
             If Not m_Items Is Nothing AndAlso Not myCurrent Is Nothing Then

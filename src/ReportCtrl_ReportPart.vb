@@ -83,7 +83,7 @@ Friend Class ReportCtrl_ReportPart
             Return PaperRect
         End Get
     End Property
-    Public ReadOnly Property Item() As Object
+    Public ReadOnly Property Item() As Object Implements IReportSelectableItem.Item
         Get
             Return m_Report
         End Get
@@ -116,7 +116,7 @@ Friend Class ReportCtrl_ReportPart
     End Property
 
 
-    Public Overloads ReadOnly Property SectionPart(ByVal s As VelvatorCollectorEngine.ReportSection) As ReportCtrl_SectionPart
+    Default Public Overloads ReadOnly Property SectionPart(ByVal s As VelvatorCollectorEngine.ReportSection) As ReportCtrl_SectionPart
         Get
             For Each sp As ReportCtrl_SectionPart In m_SectionParts
                 If sp.Section Is s Then
@@ -126,7 +126,7 @@ Friend Class ReportCtrl_ReportPart
             Return Nothing
         End Get
     End Property
-    Public Overloads ReadOnly Property SectionPart(ByVal s As VelvatorCollectorEngine.ReportSection.SectionTypes) As ReportCtrl_SectionPart
+    Default Public Overloads ReadOnly Property SectionPart(ByVal s As VelvatorCollectorEngine.ReportSection.SectionTypes) As ReportCtrl_SectionPart
         Get
             For Each sp As ReportCtrl_SectionPart In m_SectionParts
                 If sp.Section.SectionType = s Then

@@ -81,6 +81,12 @@ Friend Class ReportCtrl_ItemPart
         End Get
     End Property
 
+    Private ReadOnly Property SelectableItem() As Object Implements IReportSelectableItem.Item
+        Get
+            Return Me.m_Item
+        End Get
+    End Property
+
     Public ReadOnly Property SelectablePoints() As List(Of Rectangle)
         Get
             Return Me.m_SelectablePoints
@@ -434,7 +440,7 @@ Friend Class ReportCtrl_SectionPart
         End Get
     End Property
 
-    Public ReadOnly Property Item() As Object
+    Public ReadOnly Property Item() As Object Implements IReportSelectableItem.Item
         Get
             Return Me.Section
         End Get
@@ -579,7 +585,7 @@ Friend Class ReportCtrl_SectionPart
 
     Public Function HeaderHeight() As Double
         ' Must match the header font in DrawSection.
-        Dim f As Font = New Font("Arial", Me.ReportPart.Scale * 15, FontStyle.Regular)
+        Dim f As Font = New Font("Arial", CSng(Me.ReportPart.Scale * 15), FontStyle.Regular)
         Dim r As New Rectangle
         r.X = Me.ReportPart.MarginRect.Left
         r.Y = Me.Y
@@ -605,7 +611,7 @@ Friend Class ReportCtrl_SectionPart
             'Header:
             If DesignMode Then
                 ' Must use the same font as HeaderHeight, so both agree on the header height.
-                Dim f As Font = New Font("Arial", .Scale * 15, FontStyle.Regular)
+                Dim f As Font = New Font("Arial", CSng(.Scale * 15), FontStyle.Regular)
                 Dim r As New Rectangle
                 Dim bsh As Brush
 

@@ -16,6 +16,16 @@ Namespace Global.VelvatorCollectorEngine
         Private ReadOnly m_ShowProperties As New ShowProperty_List
         Private m_IsReadOnly As Boolean
         <NonSerialized()> Private m_BasePath As String
+        Private m_RowColorProperty As ItemProperty
+
+        ''' <summary>
+        ''' How the search text is matched with the names, in the order of the search combo box.
+        ''' </summary>
+        Public Enum FilterOptions
+            StartsWith
+            Contains
+            EndsWith
+        End Enum
 
         <NonSerialized()> Public Event OnIsReadOnlyChanged(ByVal sender As Object)
 
@@ -79,6 +89,45 @@ Namespace Global.VelvatorCollectorEngine
         End Property
 
         ''' <summary>
+        ''' The items that hold one of the ticked values of every filter row and whose name matches
+        ''' the search text.
+        ''' </summary>
+        Public Function Items_GetFiltered(ByVal selected As List(Of ItemValuesSelected), ByVal searchText As String, ByVal opt As FilterOptions) As List(Of Item)
+            Return m_Items.Where(Function(i) selected.All(Function(s) i.Assocations.Any(Function(a) s.Values.Contains(a.ItemValue))) AndAlso NameMatches(i.Name, searchText, opt)).ToList
+        End Function
+
+        Private Shared Function NameMatches(ByVal name As String, ByVal searchText As String, ByVal opt As FilterOptions) As Boolean
+            If String.IsNullOrEmpty(searchText) Then Return True
+            Dim c As StringComparison = StringComparison.CurrentCultureIgnoreCase
+            Select Case opt
+                Case FilterOptions.StartsWith : Return name.StartsWith(searchText, c)
+                Case FilterOptions.EndsWith : Return name.EndsWith(searchText, c)
+                Case Else : Return name.IndexOf(searchText, c) >= 0
+            End Select
+        End Function
+
+        ''' <summary>
+        ''' The colour property that paints the rows of the item list, or Nothing.
+        ''' </summary>
+        Public Function RowColor_FindProperty() As ItemProperty
+            Return m_RowColorProperty
+        End Function
+
+        ''' <summary>
+        ''' Adds a group with a colour property and a few colours, and paints the rows with it.
+        ''' </summary>
+        Public Sub RowColor_AddDefaultProperty()
+            Dim g As New ItemPropertyGroup With {.Name = "Row colour", .IsForFilter = False}
+            Dim p As New ItemProperty With {.Name = "Row colour", .Type = ItemPropertyTypes.Color, .IsForFilter = False}
+            g.Properties.Add(p)
+            For Each c As Color In {Color.LightPink, Color.LightGreen, Color.LightBlue, Color.LightYellow, Color.LightGray}
+                p.ValuesMain.Add(New ItemValue(c))
+            Next
+            m_ItemPropertyGroups.Add(g)
+            m_RowColorProperty = p
+        End Sub
+
+        ''' <summary>
         ''' Takes the values away from every item that holds them.
         ''' </summary>
         Friend Sub ForgetValues(ByVal values As List(Of ItemValue))
@@ -92,6 +141,7 @@ Namespace Global.VelvatorCollectorEngine
         ''' </summary>
         Friend Sub ForgetProperty(ByVal prop As ItemProperty)
             ForgetValues(prop.Values)
+            If prop Is m_RowColorProperty Then m_RowColorProperty = Nothing
             For Each sp As ShowProperty In m_ShowProperties.Where(Function(x) x.ItemProperty Is prop).ToList
                 m_ShowProperties.Remove(sp)
             Next

@@ -1,3 +1,5 @@
+Imports System.IO
+
 Namespace Global.VelvatorCollectorEngine
 
     ''' <summary>
@@ -7,13 +9,73 @@ Namespace Global.VelvatorCollectorEngine
         Friend m_Collector As Collector
         Private ReadOnly m_Assocations As New List(Of ItemAssociation)
         Private ReadOnly m_AdditionalPictures As New List(Of ItemPicture)
+        <NonSerialized()> Private m_NoOfPictures As Integer
 
-        Public Property Name() As String = ""
-        Public Property Description() As String = ""
+        <PROPCategory("PROP_MainGroup")> Public Property Name() As String = ""
+        <PROPCategory("PROP_MainGroup")> Public Property Description() As String = ""
         ''' <summary>
         ''' The item's picture folder under the collection's BasePath; empty for none.
         ''' </summary>
         Public Property SubDir() As String = ""
+
+        ''' <summary>
+        ''' The number of pictures as counted by the last NoOfPictures_Refresh.
+        ''' </summary>
+        Public ReadOnly Property NoOfPictures() As Integer
+            Get
+                Return m_NoOfPictures
+            End Get
+        End Property
+
+        Public Sub NoOfPictures_Refresh()
+            m_NoOfPictures = m_AdditionalPictures.Count
+            If SubDir.Length > 0 AndAlso m_Collector.BasePath IsNot Nothing AndAlso Directory.Exists(SubDir_FullPath) Then
+                m_NoOfPictures += Directory.GetFiles(SubDir_FullPath).Length
+            End If
+        End Sub
+
+        Public Function SubDir_FullPath() As String
+            Return Path.Combine(m_Collector.BasePath, SubDir)
+        End Function
+
+        ''' <summary>
+        ''' Copies the file into the item's picture folder, which it gets on its first picture.
+        ''' </summary>
+        Public Sub SubDir_AddPicture(ByVal fileName As String)
+            If m_Collector.BasePath Is Nothing Then Throw New InvalidOperationException("Save the collection first: pictures are kept in folders beside its file.")
+            If SubDir.Length = 0 Then
+                Dim n As Integer = 1
+                Do While Directory.Exists(Path.Combine(m_Collector.BasePath, "Item" & n))
+                    n += 1
+                Loop
+                SubDir = "Item" & n
+            End If
+            Directory.CreateDirectory(SubDir_FullPath)
+            File.Copy(fileName, Path.Combine(SubDir_FullPath, Path.GetFileName(fileName)), True)
+            NoOfPictures_Refresh()
+        End Sub
+
+        ''' <summary>
+        ''' The item's value of the row colour property, or Nothing.
+        ''' </summary>
+        Public Function FindRowColor() As ItemValue
+            Dim p As ItemProperty = m_Collector.RowColor_FindProperty
+            If p Is Nothing Then Return Nothing
+            Return GetValue(p)
+        End Function
+
+        ''' <summary>
+        ''' Takes the name, description, values and additional pictures of the other item; the
+        ''' picture folder stays its own.
+        ''' </summary>
+        Public Sub CopyFrom(ByVal source As Item)
+            Name = source.Name
+            Description = source.Description
+            m_Assocations.AddRange(source.Assocations.Select(Function(a) New ItemAssociation(a.ItemValue)))
+            For Each p As ItemPicture In source.AdditionalPictures
+                m_AdditionalPictures.Add(New ItemPicture(Me, ItemPicture.Types.url, p.Url))
+            Next
+        End Sub
 
         Public ReadOnly Property Collector() As Collector
             Get
@@ -52,6 +114,25 @@ Namespace Global.VelvatorCollectorEngine
         Public Sub SetValue_One(ByVal prop As ItemProperty, ByVal value As ItemValue)
             m_Assocations.RemoveAll(Function(a) a.ItemValue.ItemProperty Is prop)
             If value IsNot Nothing Then m_Assocations.Add(New ItemAssociation(value))
+        End Sub
+
+        ''' <summary>
+        ''' Sets the value that the property grid gives: text or a colour. A value the property
+        ''' lacks is added when it takes new values; empty text clears the value.
+        ''' </summary>
+        Public Sub SetValue_One_FromObject(ByVal prop As ItemProperty, ByVal value As Object)
+            If value Is Nothing OrElse (TypeOf value Is String AndAlso CStr(value).Length = 0) Then
+                SetValue_One(prop, Nothing)
+                Exit Sub
+            End If
+            Dim found As ItemValue = prop.Values.FirstOrDefault(Function(v) If(TypeOf value Is Color, v.ValueInteger = DirectCast(value, Color).ToArgb, v.ToString = CStr(value)))
+            If found Is Nothing Then
+                If Not prop.AutoAddNewValues Then Throw New ArgumentException(String.Format("{0} is not a value of {1}.", value, prop.Name))
+                found = New ItemValue
+                prop.ValuesMain.Add(found)
+                found.Value = value
+            End If
+            SetValue_One(prop, found)
         End Sub
 
         Public Overrides Function ToString() As String

@@ -97,8 +97,60 @@ Namespace Global.VelvatorCollectorEngine
             Next
         End Sub
 
+        <ComponentModel.Browsable(False)> Public ReadOnly Property _Self() As ItemProperty
+            Get
+                Return Me
+            End Get
+        End Property
+
         Public Overrides Function ToString() As String
             Return Name
+        End Function
+    End Class
+
+    Public Class ItemPropertyTypes_Converter
+
+        ''' <summary>
+        ''' Orders two items by their value of the property in its kind (numbers, dates, text);
+        ''' direction 1 is ascending, -1 descending. Items without a value come last either way.
+        ''' </summary>
+        Public Shared Function CompareItems(ByVal prop As ItemProperty, ByVal x As Item, ByVal y As Item, ByVal direction As Integer) As Integer
+            Dim vx As ItemValue = x.GetValue(prop)
+            Dim vy As ItemValue = y.GetValue(prop)
+            If vx Is Nothing OrElse vy Is Nothing Then Return (vx Is Nothing).CompareTo(vy Is Nothing)
+            Select Case prop.Type
+                Case ItemPropertyTypes.Integer, ItemPropertyTypes.Decimal, ItemPropertyTypes.Currency
+                    Return direction * vx.ValueDouble.CompareTo(vy.ValueDouble)
+                Case ItemPropertyTypes.DateTime
+                    Return direction * vx.ValueData.CompareTo(vy.ValueData)
+                Case Else
+                    Return direction * String.Compare(vx.ToString, vy.ToString)
+            End Select
+        End Function
+    End Class
+
+    ''' <summary>
+    ''' Marks the Item settings that the item's property tab shows first.
+    ''' </summary>
+    <AttributeUsage(AttributeTargets.Property)> Public Class PROPCategoryAttribute
+        Inherits Attribute
+        Private ReadOnly m_Category As String
+
+        Public Sub New(ByVal category As String)
+            m_Category = category
+        End Sub
+    End Class
+End Namespace
+
+Namespace Global.VelvatorLib
+
+    Public Class RectangleUtil
+
+        ''' <summary>
+        ''' The same rectangle with a width and height that are not negative.
+        ''' </summary>
+        Public Shared Function Normalize(ByVal r As Rectangle) As Rectangle
+            Return Rectangle.FromLTRB(Math.Min(r.Left, r.Right), Math.Min(r.Top, r.Bottom), Math.Max(r.Left, r.Right), Math.Max(r.Top, r.Bottom))
         End Function
     End Class
 End Namespace

@@ -118,5 +118,31 @@ Namespace Global.VelvatorCollectorEngine
 
     <Serializable()> Public Class ShowProperty_List
         Inherits BindingList(Of ShowProperty)
+
+        ''' <summary>
+        ''' Moves the column to stand before the one now at toIndex (Count for last) and returns it.
+        ''' </summary>
+        Public Function MoveItem(ByVal fromIndex As Integer, ByVal toIndex As Integer, ByVal unused As Object) As ShowProperty
+            Dim sp As ShowProperty = Me(fromIndex)
+            RemoveAt(fromIndex)
+            If toIndex > fromIndex Then toIndex -= 1
+            Insert(toIndex, sp)
+            Return sp
+        End Function
+    End Class
+
+    ''' <summary>
+    ''' The values ticked in one filter row; Prop is Nothing for a group row.
+    ''' </summary>
+    Public Class ItemValuesSelected
+        Private ReadOnly m_Values As New List(Of ItemValue)
+
+        Public Property Prop() As ItemProperty
+
+        Public ReadOnly Property Values() As List(Of ItemValue)
+            Get
+                Return m_Values
+            End Get
+        End Property
     End Class
 End Namespace
