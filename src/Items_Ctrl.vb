@@ -649,14 +649,16 @@ Public Class Items_Ctrl
 
     ''' <summary>
     ''' Clicking the column already sorted flips the direction, and clicking another column sorts by
-    ''' it ascending. Columns 0 and 1 sort by name or picture count. Columns from 2 on map to
-    ''' ShowProperties(e.Column - 2). Errors are ignored.
+    ''' it ascending. Column 0 sorts by name and the picture count column, when shown, by picture
+    ''' count. The columns after them map to ShowProperties in order. Errors are ignored.
     ''' </summary>
     Private Sub ListView_Items_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles ListView_Items.ColumnClick
         Try
 
-            If Not Me.ourCollector Is Nothing AndAlso e.Column - 2 < Me.ourCollector.ShowProperties.Count Then
-                If e.Column = 0 Or e.Column = 1 Then
+            Dim A As Int32 = 1
+            If Not Me.ourCollector Is Nothing AndAlso Me.ourCollector.ShowNoOfPictures Then A = 2
+            If Not Me.ourCollector Is Nothing AndAlso e.Column - A < Me.ourCollector.ShowProperties.Count Then
+                If e.Column < A Then
                     If Me.SortProp Is Nothing Then
                         If ListView_Items.Sorting = SortOrder.Ascending Then
                             ListView_Items.Sorting = SortOrder.Descending
@@ -669,7 +671,7 @@ Public Class Items_Ctrl
                     End If
                     SortCol = e.Column
                 Else
-                    Dim x As VelvatorCollectorEngine.ItemProperty = Me.ourCollector.ShowProperties(e.Column - 2).ItemProperty
+                    Dim x As VelvatorCollectorEngine.ItemProperty = Me.ourCollector.ShowProperties(e.Column - A).ItemProperty
                     If Me.SortProp Is x Then
                         If ListView_Items.Sorting = SortOrder.Ascending Then
                             ListView_Items.Sorting = SortOrder.Descending
