@@ -28,6 +28,7 @@ Partial Class Form_Main
         Me.Windows_MenuItem = New System.Windows.Forms.ToolStripMenuItem("&Windows")
         Me.ItemProperties_MenuItem = New System.Windows.Forms.ToolStripMenuItem("Item &properties")
         Me.Items_MenuItem = New System.Windows.Forms.ToolStripMenuItem("&Items")
+        Me.Reports_MenuItem = New System.Windows.Forms.ToolStripMenuItem("&Reports")
         Me.MenuStrip1.SuspendLayout()
         Me.SuspendLayout()
         '
@@ -36,7 +37,7 @@ Partial Class Form_Main
         Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.File_MenuItem, Me.Windows_MenuItem})
         Me.MenuStrip1.MdiWindowListItem = Me.Windows_MenuItem
         Me.MenuStrip1.Name = "MenuStrip1"
-        Me.Windows_MenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ItemProperties_MenuItem, Me.Items_MenuItem})
+        Me.Windows_MenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ItemProperties_MenuItem, Me.Items_MenuItem, Me.Reports_MenuItem})
         '
         'File_MenuItem
         '
@@ -70,4 +71,5 @@ Partial Class Form_Main
     Friend WithEvents Windows_MenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ItemProperties_MenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Items_MenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Reports_MenuItem As System.Windows.Forms.ToolStripMenuItem
 End Class

@@ -132,6 +132,10 @@ Public Class Form_Main
         ShowChild(Of Form_Items)(Sub(f) f.myCollector = m_Collector)
     End Sub
 
+    Private Sub Reports_MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Reports_MenuItem.Click
+        ShowChild(Of MDIForm_Reports)(Sub(f) f.OurCollector = m_Collector)
+    End Sub
+
     Private Sub Exit_MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Exit_MenuItem.Click
         Me.Close()
     End Sub

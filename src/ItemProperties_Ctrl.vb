@@ -2,7 +2,8 @@ Imports VelvatorCollectorEngine
 
 ''' <summary>
 ''' Tree of the property groups and their properties. In edit mode groups and properties are added,
-''' renamed by label edit and deleted here; outside it the tree only shows them.
+''' renamed by label edit and deleted here; outside it the tree only shows them. Properties, and
+''' the item's Name field when shown, are dragged from here into the report designer.
 ''' </summary>
 Public Class ItemProperties_Ctrl
 
@@ -10,6 +11,7 @@ Public Class ItemProperties_Ctrl
 
     Private m_ItemPropertyGroups As ItemPropertyGroup_List
     Private m_IsEditMode As Boolean = True
+    Private m_ShowNameField As Boolean
 
     Public Sub New()
         InitializeComponent()
@@ -18,6 +20,14 @@ Public Class ItemProperties_Ctrl
 
     Public Property OurEnableDrag() As Boolean
     Public Property OurShowNameField() As Boolean
+        Get
+            Return m_ShowNameField
+        End Get
+        Set(ByVal value As Boolean)
+            m_ShowNameField = value
+            Fill()
+        End Set
+    End Property
 
     Public Property OurItemPropertyGroups() As ItemPropertyGroup_List
         Get
@@ -46,6 +56,7 @@ Public Class ItemProperties_Ctrl
     Private Sub Fill()
         TreeView_Properties.Nodes.Clear()
         If m_ItemPropertyGroups Is Nothing Then Exit Sub
+        If m_ShowNameField Then AddNode(TreeView_Properties.Nodes, ReportItem.SpecialItemTypes.Name)
         For Each g As ItemPropertyGroup In m_ItemPropertyGroups
             Dim gn As TreeNode = AddNode(TreeView_Properties.Nodes, g)
             For Each p As ItemProperty In g.Properties
@@ -84,6 +95,7 @@ Public Class ItemProperties_Ctrl
         Dim gn As TreeNode = TreeView_Properties.SelectedNode
         If Not m_IsEditMode OrElse gn Is Nothing Then Exit Sub
         If gn.Parent IsNot Nothing Then gn = gn.Parent
+        If Not TypeOf gn.Tag Is ItemPropertyGroup Then Exit Sub
         Dim p As New ItemProperty With {.Name = My.Resources.CtrlItemProperties_NewProperty}
         DirectCast(gn.Tag, ItemPropertyGroup).Properties.Add(p)
         StartEdit(AddNode(gn.Nodes, p))
@@ -91,7 +103,7 @@ Public Class ItemProperties_Ctrl
 
     Private Sub ToolStripButton_Delete_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButton_Delete.Click
         Dim n As TreeNode = TreeView_Properties.SelectedNode
-        If Not m_IsEditMode OrElse n Is Nothing Then Exit Sub
+        If Not m_IsEditMode OrElse n Is Nothing OrElse TypeOf n.Tag Is ReportItem.SpecialItemTypes Then Exit Sub
         Dim q As String = My.Resources.CtrlItemProperties_DeleteProperty
         If TypeOf n.Tag Is ItemPropertyGroup Then q = My.Resources.CtrlItemProperties_DeleteGroup
         If MessageBox.Show(Me, q, "", MessageBoxButtons.YesNo) = DialogResult.Yes Then DeleteSelected()
@@ -102,7 +114,7 @@ Public Class ItemProperties_Ctrl
     ''' </summary>
     Friend Sub DeleteSelected()
         Dim n As TreeNode = TreeView_Properties.SelectedNode
-        If Not m_IsEditMode OrElse n Is Nothing Then Exit Sub
+        If Not m_IsEditMode OrElse n Is Nothing OrElse TypeOf n.Tag Is ReportItem.SpecialItemTypes Then Exit Sub
         If TypeOf n.Tag Is ItemPropertyGroup Then
             m_ItemPropertyGroups.Remove(DirectCast(n.Tag, ItemPropertyGroup))
         Else
@@ -116,14 +128,26 @@ Public Class ItemProperties_Ctrl
         If e.Label Is Nothing OrElse Not m_IsEditMode Then Exit Sub
         If TypeOf e.Node.Tag Is ItemPropertyGroup Then
             DirectCast(e.Node.Tag, ItemPropertyGroup).Name = e.Label
-        Else
+        ElseIf TypeOf e.Node.Tag Is ItemProperty Then
             DirectCast(e.Node.Tag, ItemProperty).Name = e.Label
+        Else
+            e.CancelEdit = True
+            Exit Sub
         End If
         RaiseEvent MyOnCurrentChangeEvent(Me, e.Node.Tag, True)
     End Sub
 
     Private Sub TreeView_Properties_AfterSelect(ByVal sender As Object, ByVal e As TreeViewEventArgs) Handles TreeView_Properties.AfterSelect
         RaiseEvent MyOnCurrentChangeEvent(Me, e.Node.Tag, False)
+    End Sub
+
+    Private Sub TreeView_Properties_ItemDrag(ByVal sender As Object, ByVal e As ItemDragEventArgs) Handles TreeView_Properties.ItemDrag
+        Dim tag As Object = DirectCast(e.Item, TreeNode).Tag
+        If TypeOf tag Is ItemProperty Then
+            DoDragDrop(New DataObject(tag), DragDropEffects.Copy)
+        ElseIf TypeOf tag Is ReportItem.SpecialItemTypes Then
+            DoDragDrop(New DataObject("VelvatorCollectorEngine.SpecialProperty", tag), DragDropEffects.Copy)
+        End If
     End Sub
 
     ''' <summary>

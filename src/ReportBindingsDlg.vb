@@ -92,7 +92,7 @@ Public Class ReportBindingsDlg
         End Property
     End Class
 
-    Private Sub ReportItemListBindingSource_AddingNew(ByVal sender As Object, ByVal e As System.ComponentModel.AddingNewEventArgs) Handles ReportItemListBindingSource.AddingNew
+    Private Sub ReportItemListBindingSource_AddingNew(ByVal sender As Object, ByVal e As System.ComponentModel.AddingNewEventArgs) Handles ReportBindingListBindingSource.AddingNew
         Dim newBinding As New VelvatorCollectorEngine.ReportBinding
         newBinding.Report = Me.OurReport
         e.NewObject = newBinding

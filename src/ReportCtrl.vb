@@ -850,7 +850,7 @@ Public Class ReportCtrl
             ' y is passed ByRef, and each section moves it down by the space it used.
             Dim y As Integer = m_ReportPart.MarginRect.Top
             Me.DrawSection(VelvatorCollectorEngine.ReportSection.SectionTypes.Header, y, clip)
-            Me.DrawSection(VelvatorCollectorEngine.ReportSection.SectionTypes.GroupHeader, y, clip)
+            Me.DrawSection(VelvatorCollectorEngine.ReportSection.SectionTypes.PageHead, y, clip)
             For i As Integer = 0 To OurReport.Sections.Count - 1
                 If OurReport.Sections(i).SectionType = VelvatorCollectorEngine.ReportSection.SectionTypes.Group Then
                     Me.DrawSection(OurReport.Sections(i), y, clip)
@@ -866,7 +866,7 @@ Public Class ReportCtrl
                 End If
             Next
             Me.DrawSection(VelvatorCollectorEngine.ReportSection.SectionTypes.Footer, y, clip)
-            Me.DrawSection(VelvatorCollectorEngine.ReportSection.SectionTypes.ReportFooter, y, clip)
+            Me.DrawSection(VelvatorCollectorEngine.ReportSection.SectionTypes.PageFoot, y, clip)
 
             ' The dotted line marks where the last section ends.
             Dim p As New Pen(Color.Black)

@@ -46,7 +46,7 @@ Namespace Global.VelvatorCollectorEngine
         Private ReadOnly m_Bindings As New ReportBinding_List
 
         Public Sub New()
-            m_Sections.Add(New ReportSection(ReportSection.SectionTypes.Detail) With {.Height = 1})
+            m_Sections.Add(New ReportSection(ReportSection.SectionTypes.Detail))
         End Sub
 
         Public Property Name() As String
