@@ -24,6 +24,7 @@ Partial Class Form_Main
         Me.Save_MenuItem = New System.Windows.Forms.ToolStripMenuItem("&Save")
         Me.SaveAs_MenuItem = New System.Windows.Forms.ToolStripMenuItem("Save &As...")
         Me.ReadOnly_MenuItem = New System.Windows.Forms.ToolStripMenuItem("&Read only")
+        Me.PrintReport_MenuItem = New System.Windows.Forms.ToolStripMenuItem("&Print report")
         Me.Exit_MenuItem = New System.Windows.Forms.ToolStripMenuItem("E&xit")
         Me.Windows_MenuItem = New System.Windows.Forms.ToolStripMenuItem("&Windows")
         Me.ItemProperties_MenuItem = New System.Windows.Forms.ToolStripMenuItem("Item &properties")
@@ -41,7 +42,7 @@ Partial Class Form_Main
         '
         'File_MenuItem
         '
-        Me.File_MenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.New_MenuItem, Me.Open_MenuItem, Me.Save_MenuItem, Me.SaveAs_MenuItem, New System.Windows.Forms.ToolStripSeparator, Me.ReadOnly_MenuItem, New System.Windows.Forms.ToolStripSeparator, Me.Exit_MenuItem})
+        Me.File_MenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.New_MenuItem, Me.Open_MenuItem, Me.Save_MenuItem, Me.SaveAs_MenuItem, New System.Windows.Forms.ToolStripSeparator, Me.PrintReport_MenuItem, New System.Windows.Forms.ToolStripSeparator, Me.ReadOnly_MenuItem, New System.Windows.Forms.ToolStripSeparator, Me.Exit_MenuItem})
         Me.New_MenuItem.ShortcutKeys = System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.N
         Me.Open_MenuItem.ShortcutKeys = System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.O
         Me.Save_MenuItem.ShortcutKeys = System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.S
@@ -67,6 +68,7 @@ Partial Class Form_Main
     Friend WithEvents Save_MenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SaveAs_MenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ReadOnly_MenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PrintReport_MenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Exit_MenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Windows_MenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ItemProperties_MenuItem As System.Windows.Forms.ToolStripMenuItem

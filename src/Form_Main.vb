@@ -102,6 +102,26 @@ Public Class Form_Main
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Print report offers the collection's reports as they are when the File menu opens.
+    ''' </summary>
+    Private Sub File_MenuItem_DropDownOpening(ByVal sender As Object, ByVal e As EventArgs) Handles File_MenuItem.DropDownOpening
+        PrintReport_MenuItem.DropDownItems.Clear()
+        For Each r As Report In m_Collector.Reports
+            PrintReport_MenuItem.DropDownItems.Add(r.Name, Nothing, AddressOf PrintReport_Click).Tag = r
+        Next
+        PrintReport_MenuItem.Enabled = m_Collector.Reports.Count > 0
+    End Sub
+
+    ''' <summary>
+    ''' Prints the report over the items that the active Items window shows, else over all items.
+    ''' </summary>
+    Friend Sub PrintReport_Click(ByVal sender As Object, ByVal e As EventArgs)
+        Dim shown As Form_Items = TryCast(Me.ActiveMdiChild, Form_Items)
+        Dim items As New List(Of Item)(If(shown Is Nothing, m_Collector.Items.ToList, shown.myItems))
+        ReportCtrl_ReportPart.OurPrint(Me, DirectCast(DirectCast(sender, ToolStripItem).Tag, Report), items)
+    End Sub
+
     Private Sub ReadOnly_MenuItem_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ReadOnly_MenuItem.CheckedChanged
         m_Collector.IsReadOnly = ReadOnly_MenuItem.Checked
     End Sub

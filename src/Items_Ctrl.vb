@@ -99,6 +99,18 @@ Public Class Items_Ctrl
             MessageBox.Show(Me, ex.Message)
         End Try
     End Sub
+    ''' <summary>
+    ''' Lists the collector's reports as they are when the drop-down opens.
+    ''' </summary>
+    Private Sub Reports_ToolStripDropDownButton_DropDownOpening(ByVal sender As Object, ByVal e As EventArgs) Handles Reports_ToolStripDropDownButton.DropDownOpening
+        Me.Reports_ToolStripDropDownButton.DropDownItems.Clear()
+        For Each ri As Report In ourCollector.Reports
+            Dim b As New ToolStripButton(ri.Name)
+            b.Tag = ri
+            AddHandler b.Click, AddressOf ReportSubmenu_OnClick
+            Me.Reports_ToolStripDropDownButton.DropDownItems.Add(b)
+        Next
+    End Sub
     Private m_Items As List(Of Item)
     ''' <summary>
     ''' The setter keeps the given list itself and sorts it, so the caller's list is reordered too.

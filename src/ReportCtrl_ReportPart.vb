@@ -302,7 +302,7 @@ Friend Class ReportCtrl_ReportPart
             rep.m_PrintItems = items
             Dim ppd As New Windows.Forms.PrintDialog
             ppd.Document = rep.PrintDocument
-            ppd.ShowDialog(parent)
+            If ppd.ShowDialog(parent) = Windows.Forms.DialogResult.OK Then rep.PrintDocument.Print()
         Catch ex As Exception
             Windows.Forms.MessageBox.Show(parent, ex.Message)
         End Try
@@ -405,8 +405,10 @@ Friend Class ReportCtrl_ReportPart
                         checkBottomBounds = False
                     End If
                 End If
-                Me.m_PrintCurrSectionNo += 1
-                If Me.m_PrintCurrSectionNo >= Me.Report.Sections.Count Then
+                ' Footers run from the last section back to the outermost changed group, so the
+                ' innermost group closes first.
+                Me.m_PrintCurrSectionNo -= 1
+                If Me.m_PrintCurrSectionNo < Me.m_PrintFirstSectionNo Then
                     'next item
                     Me.m_PrintCurrItemNo += 1
                     If Me.m_PrintCurrItemNo < Me.m_PrintItems.Count Then

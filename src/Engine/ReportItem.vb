@@ -29,7 +29,7 @@ Namespace Global.VelvatorCollectorEngine
         Public Enum SpecialItemTypes
             None
             Name
-            PartNumber
+            PartNumber = Name
         End Enum
 
         Friend m_Section As ReportSection
