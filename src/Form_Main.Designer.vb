@@ -25,6 +25,10 @@ Partial Class Form_Main
         Me.SaveAs_MenuItem = New System.Windows.Forms.ToolStripMenuItem("Save &As...")
         Me.ReadOnly_MenuItem = New System.Windows.Forms.ToolStripMenuItem("&Read only")
         Me.PrintReport_MenuItem = New System.Windows.Forms.ToolStripMenuItem("&Print report")
+        Me.ExportItems_MenuItem = New System.Windows.Forms.ToolStripMenuItem("&Export items...")
+        Me.ExportProperties_MenuItem = New System.Windows.Forms.ToolStripMenuItem("Export p&roperties...")
+        Me.ImportItems_MenuItem = New System.Windows.Forms.ToolStripMenuItem("&Import items...")
+        Me.ImportProperties_MenuItem = New System.Windows.Forms.ToolStripMenuItem("Import proper&ties...")
         Me.Exit_MenuItem = New System.Windows.Forms.ToolStripMenuItem("E&xit")
         Me.Windows_MenuItem = New System.Windows.Forms.ToolStripMenuItem("&Windows")
         Me.ItemProperties_MenuItem = New System.Windows.Forms.ToolStripMenuItem("Item &properties")
@@ -42,7 +46,7 @@ Partial Class Form_Main
         '
         'File_MenuItem
         '
-        Me.File_MenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.New_MenuItem, Me.Open_MenuItem, Me.Save_MenuItem, Me.SaveAs_MenuItem, New System.Windows.Forms.ToolStripSeparator, Me.PrintReport_MenuItem, New System.Windows.Forms.ToolStripSeparator, Me.ReadOnly_MenuItem, New System.Windows.Forms.ToolStripSeparator, Me.Exit_MenuItem})
+        Me.File_MenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.New_MenuItem, Me.Open_MenuItem, Me.Save_MenuItem, Me.SaveAs_MenuItem, New System.Windows.Forms.ToolStripSeparator, Me.PrintReport_MenuItem, New System.Windows.Forms.ToolStripSeparator, Me.ExportItems_MenuItem, Me.ExportProperties_MenuItem, Me.ImportItems_MenuItem, Me.ImportProperties_MenuItem, New System.Windows.Forms.ToolStripSeparator, Me.ReadOnly_MenuItem, New System.Windows.Forms.ToolStripSeparator, Me.Exit_MenuItem})
         Me.New_MenuItem.ShortcutKeys = System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.N
         Me.Open_MenuItem.ShortcutKeys = System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.O
         Me.Save_MenuItem.ShortcutKeys = System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.S
@@ -69,6 +73,10 @@ Partial Class Form_Main
     Friend WithEvents SaveAs_MenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ReadOnly_MenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents PrintReport_MenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExportItems_MenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExportProperties_MenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ImportItems_MenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ImportProperties_MenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Exit_MenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Windows_MenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ItemProperties_MenuItem As System.Windows.Forms.ToolStripMenuItem

@@ -117,9 +117,35 @@ Public Class Form_Main
     ''' Prints the report over the items that the active Items window shows, else over all items.
     ''' </summary>
     Friend Sub PrintReport_Click(ByVal sender As Object, ByVal e As EventArgs)
+        ReportCtrl_ReportPart.OurPrint(Me, DirectCast(DirectCast(sender, ToolStripItem).Tag, Report), ShownItems())
+    End Sub
+
+    ''' <summary>
+    ''' The items that the active Items window shows, else all items.
+    ''' </summary>
+    Private Function ShownItems() As List(Of Item)
         Dim shown As Form_Items = TryCast(Me.ActiveMdiChild, Form_Items)
-        Dim items As New List(Of Item)(If(shown Is Nothing, m_Collector.Items.ToList, shown.myItems))
-        ReportCtrl_ReportPart.OurPrint(Me, DirectCast(DirectCast(sender, ToolStripItem).Tag, Report), items)
+        Return New List(Of Item)(If(shown Is Nothing, m_Collector.Items.ToList, shown.myItems))
+    End Function
+
+    Private Sub ExportItems_MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ExportItems_MenuItem.Click
+        Using d As New XMLExport_Items With {.myCollector = m_Collector, .myItems = ShownItems()}
+            d.ShowDialog(Me)
+        End Using
+    End Sub
+
+    Private Sub ExportProperties_MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ExportProperties_MenuItem.Click
+        Using d As New XMLExport_Properties With {.myCollector = m_Collector}
+            d.ShowDialog(Me)
+        End Using
+    End Sub
+
+    Private Sub ImportItems_MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ImportItems_MenuItem.Click
+        XMLImport_Items.myStartDialog(Me, m_Collector)
+    End Sub
+
+    Private Sub ImportProperties_MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ImportProperties_MenuItem.Click
+        XMLImport_Properties.myStartDialog(Me, m_Collector)
     End Sub
 
     Private Sub ReadOnly_MenuItem_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ReadOnly_MenuItem.CheckedChanged
