@@ -34,14 +34,17 @@ Partial Class Form_Main
         Me.ItemProperties_MenuItem = New System.Windows.Forms.ToolStripMenuItem("Item &properties")
         Me.Items_MenuItem = New System.Windows.Forms.ToolStripMenuItem("&Items")
         Me.Reports_MenuItem = New System.Windows.Forms.ToolStripMenuItem("&Reports")
+        Me.Help_MenuItem = New System.Windows.Forms.ToolStripMenuItem("&Help")
+        Me.Registration_MenuItem = New System.Windows.Forms.ToolStripMenuItem("&Registration...")
         Me.MenuStrip1.SuspendLayout()
         Me.SuspendLayout()
         '
         'MenuStrip1
         '
-        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.File_MenuItem, Me.Windows_MenuItem})
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.File_MenuItem, Me.Windows_MenuItem, Me.Help_MenuItem})
         Me.MenuStrip1.MdiWindowListItem = Me.Windows_MenuItem
         Me.MenuStrip1.Name = "MenuStrip1"
+        Me.Help_MenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Registration_MenuItem})
         Me.Windows_MenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ItemProperties_MenuItem, Me.Items_MenuItem, Me.Reports_MenuItem})
         '
         'File_MenuItem
@@ -82,4 +85,6 @@ Partial Class Form_Main
     Friend WithEvents ItemProperties_MenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Items_MenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Reports_MenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Help_MenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Registration_MenuItem As System.Windows.Forms.ToolStripMenuItem
 End Class

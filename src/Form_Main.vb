@@ -182,6 +182,12 @@ Public Class Form_Main
         ShowChild(Of MDIForm_Reports)(Sub(f) f.OurCollector = m_Collector)
     End Sub
 
+    Private Sub Registration_MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Registration_MenuItem.Click
+        Using f As New Form_Bob With {.bob = New BobEngine}
+            f.ShowDialog(Me)
+        End Using
+    End Sub
+
     Private Sub Exit_MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Exit_MenuItem.Click
         Me.Close()
     End Sub
