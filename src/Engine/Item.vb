@@ -77,7 +77,7 @@ Namespace Global.VelvatorCollectorEngine
             Next
         End Sub
 
-        Public ReadOnly Property Collector() As Collector
+        <ComponentModel.Browsable(False)> Public ReadOnly Property Collector() As Collector
             Get
                 Return m_Collector
             End Get

@@ -63,7 +63,7 @@ Namespace Global.VelvatorCollectorEngine
             End Get
         End Property
 
-        Public ReadOnly Property Collector() As Collector
+        <ComponentModel.Browsable(False)> Public ReadOnly Property Collector() As Collector
             Get
                 If m_Group Is Nothing Then Return Nothing
                 Return m_Group.m_Collector
