@@ -116,7 +116,7 @@ Public Class Form_Main
     ''' <summary>
     ''' Prints the report over the items that the active Items window shows, else over all items.
     ''' </summary>
-    Friend Sub PrintReport_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub PrintReport_Click(ByVal sender As Object, ByVal e As EventArgs)
         ReportCtrl_ReportPart.OurPrint(Me, DirectCast(DirectCast(sender, ToolStripItem).Tag, Report), ShownItems())
     End Sub
 
@@ -155,11 +155,11 @@ Public Class Form_Main
     ''' <summary>
     ''' Brings the window of that kind forward, or opens one as a maximized child window.
     ''' </summary>
-    Private Function ShowChild(Of T As {Form, New})(ByVal setCollector As Action(Of T)) As T
+    Private Sub ShowChild(Of T As {Form, New})(ByVal setCollector As Action(Of T))
         For Each f As Form In Me.MdiChildren
             If TypeOf f Is T Then
                 f.Activate()
-                Return DirectCast(f, T)
+                Exit Sub
             End If
         Next
         Dim n As New T
@@ -167,8 +167,7 @@ Public Class Form_Main
         setCollector(n)
         n.WindowState = FormWindowState.Maximized
         n.Show()
-        Return n
-    End Function
+    End Sub
 
     Private Sub ItemProperties_MenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ItemProperties_MenuItem.Click
         ShowChild(Of Form_ItemProperties)(Sub(f) f.myCollector = m_Collector)

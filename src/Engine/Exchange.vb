@@ -185,14 +185,6 @@ Namespace Global.VelvatorCollectorEngine
     Partial Public Class Item
 
         ''' <summary>
-        ''' The files in the item's picture folder.
-        ''' </summary>
-        Friend Function PictureFiles() As String()
-            If SubDir.Length = 0 OrElse m_Collector.BasePath Is Nothing OrElse Not Directory.Exists(SubDir_FullPath) Then Return New String() {}
-            Return Directory.GetFiles(SubDir_FullPath)
-        End Function
-
-        ''' <summary>
         ''' A new item of the collector from the attributes of the Item element the reader is on.
         ''' </summary>
         Public Shared Function XMLLoad_Item(ByVal x As XmlReader, ByVal unused As Object, ByVal coll As Collector) As Item

@@ -28,11 +28,16 @@ Namespace Global.VelvatorCollectorEngine
         End Property
 
         Public Sub NoOfPictures_Refresh()
-            m_NoOfPictures = m_AdditionalPictures.Count
-            If SubDir.Length > 0 AndAlso m_Collector.BasePath IsNot Nothing AndAlso Directory.Exists(SubDir_FullPath) Then
-                m_NoOfPictures += Directory.GetFiles(SubDir_FullPath).Length
-            End If
+            m_NoOfPictures = m_AdditionalPictures.Count + PictureFiles().Length
         End Sub
+
+        ''' <summary>
+        ''' The files in the item's picture folder.
+        ''' </summary>
+        Friend Function PictureFiles() As String()
+            If SubDir.Length = 0 OrElse m_Collector.BasePath Is Nothing OrElse Not Directory.Exists(SubDir_FullPath) Then Return New String() {}
+            Return Directory.GetFiles(SubDir_FullPath)
+        End Function
 
         Public Function SubDir_FullPath() As String
             Return Path.Combine(m_Collector.BasePath, SubDir)
