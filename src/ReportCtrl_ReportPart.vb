@@ -309,10 +309,16 @@ Friend Class ReportCtrl_ReportPart
     End Sub
 
     Private Sub PrintDocument_BeginPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles PrintDocument.BeginPrint
-        ' Sorts the caller's list in place, so items with equal group values end up adjacent.
-        Me.m_PrintItems.Sort(Me)
-        ' PaperSize is in hundredths of an inch, which is the same unit as PrinterUnit.Display.
-        PaperRect = New Drawing.Rectangle(0, 0, Me.PaperSize.Width, Me.PaperSize.Height)
+        ' Sorts a copy, so the caller's list keeps its order. The sort is stable: items with equal
+        ' group values end up adjacent and keep the caller's order among them.
+        Me.m_PrintItems = Me.m_PrintItems.OrderBy(Function(i) i, Me).ToList()
+        ' PaperSize is in hundredths of an inch, which is the same unit as PrinterUnit.Display. It
+        ' is always portrait, so width and height are swapped in landscape.
+        If Me.Report.Landscape Then
+            PaperRect = New Drawing.Rectangle(0, 0, Me.PaperSize.Height, Me.PaperSize.Width)
+        Else
+            PaperRect = New Drawing.Rectangle(0, 0, Me.PaperSize.Width, Me.PaperSize.Height)
+        End If
 
         ' The state is reset here because one document can be rendered more than once, for example
         ' by the preview and then by printing.

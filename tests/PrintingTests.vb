@@ -129,6 +129,46 @@ Public Class PrintingTests
     End Sub
 
     <Fact>
+    Public Sub Printing_LeavesTheCallersListAndKeepsItsOrderWithinAGroup()
+        r.Sections.Clear()
+        Band(ReportSection.SectionTypes.GroupHeader, Color.Yellow)
+        r.Sections(0).GroupFields.Add(New ReportGroupField With {.ItemProperty = country})
+        Dim detail As ReportItem = Band(ReportSection.SectionTypes.Detail, Color.White)
+        r.Bindings.Add(New ReportBinding With {.ItemProperty = colour, .ReportItem = detail, .ReportItemPropertyName = "FillColor1"})
+        r.Bindings.Add(New ReportBinding With {.ItemProperty = colour, .ReportItem = detail, .ReportItemPropertyName = "FillColor2"})
+        Dim items As New List(Of Item)
+        For k As Integer = 0 To 29
+            items.Add(AddItem("I" & k, If(k Mod 3 = 0, 0, 1), If(k Mod 4 = 0 OrElse k Mod 7 = 0, 1, 0)))
+        Next
+        Dim given As Item() = items.ToArray
+
+        Dim printed As List(Of Integer) = PrintPages(items).SelectMany(Function(b) Bars(b)).ToList
+        Assert.Equal(given, items)
+        Dim expected As New List(Of Integer)
+        For Each g As Integer In {1, 0}
+            expected.Add(Color.Yellow.ToArgb)
+            expected.AddRange(items.Where(Function(i) i.GetValue(country) Is country.ValuesMain(g)).Select(Function(i) CType(i.GetValue(colour).Value, Color).ToArgb))
+        Next
+        Assert.Equal(expected, printed)
+    End Sub
+
+    <Fact>
+    Public Sub Printing_LaysLandscapePagesOutAcrossSoNoRecordIsLost()
+        r.Sections.Clear()
+        r.Landscape = True
+        Band(ReportSection.SectionTypes.Detail, Color.Lime).Width = 20
+        Band(ReportSection.SectionTypes.ReportFooter, Color.Purple).Width = 20
+        Dim items As New List(Of Item)
+        For k As Integer = 1 To 40
+            items.Add(AddItem("I" & k, 0, 0))
+        Next
+        ' Mono's preview pages stay portrait: only what lies within a landscape sheet counts.
+        Dim found As List(Of Integer) = PrintPages(items).SelectMany(Function(b) Bars(b.Clone(New Rectangle(0, 0, b.Width, Math.Min(b.Width, b.Height)), b.PixelFormat))).ToList
+        Assert.Equal(40, found.Where(Function(k) k = Color.Lime.ToArgb).Count())
+        Assert.Equal(Color.Purple.ToArgb, found.Last)
+    End Sub
+
+    <Fact>
     Public Sub ItemsWindowReports_PreviewTheShownItems()
         r.Sections.Clear()
         Dim detail As New ReportSection(ReportSection.SectionTypes.Detail) With {.Height = 1}
