@@ -156,6 +156,20 @@ Public Class ItemsWindowTests
     End Sub
 
     <Fact>
+    Public Sub GridValue_ShowsInTheRowAndTheStatisticsAtOnce()
+        Using main As New Form_Main
+            Dim f As Form_Items = OpenWindow(main)
+            Raise(f.CtrlItem_Items.ListView_Items, "OnColumnClick", New ColumnClickEventArgs(1))
+            Dim grosz As Item = c.Items(2)
+            Dim yearRow As PropertyDescriptor = New ItemProperty_Tab().GetProperties(grosz)("Year")
+            yearRow.SetValue(grosz, "20")
+            Assert.Equal("20", f.CtrlItem_Items.ListView_Items.Items(Array.IndexOf(Names(f), "Grosz")).SubItems(1).Text)
+            Assert.Equal("Count = 3", f.ToolStripStatusLabel_Count.Text)
+            Assert.Equal("Sum = 39", f.ToolStripStatusLabel_Sum.Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub CompareItems_UsesThePropertyKindAndPutsMissingValuesLast()
         Dim a As Item = c.Items(0), b As Item = c.Items(1), none As Item = c.Items(2)
         Assert.True(ItemPropertyTypes_Converter.CompareItems(year, a, b, 1) < 0)

@@ -114,11 +114,13 @@ Namespace Global.VelvatorCollectorEngine
         End Function
 
         ''' <summary>
-        ''' Makes the value the item's only value of the property; Nothing clears it.
+        ''' Makes the value the item's only value of the property; Nothing clears it. The collector's
+        ''' item list reports the item as changed.
         ''' </summary>
         Public Sub SetValue_One(ByVal prop As ItemProperty, ByVal value As ItemValue)
             m_Assocations.RemoveAll(Function(a) a.ItemValue.ItemProperty Is prop)
             If value IsNot Nothing Then m_Assocations.Add(New ItemAssociation(value))
+            If m_Collector IsNot Nothing AndAlso m_Collector.Items.Contains(Me) Then m_Collector.Items.ResetItem(m_Collector.Items.IndexOf(Me))
         End Sub
 
         ''' <summary>
