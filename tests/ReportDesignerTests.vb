@@ -115,6 +115,10 @@ Public Class ReportDesignerTests
             Assert.Equal(Color.Blue, item.FillColor2)
             f.Text_Bold_ToolStripButton.PerformClick()
             Assert.True(item.TextBold)
+            f.Text_Italic_ToolStripButton.PerformClick()
+            f.Text_Underline_ToolStripButton.PerformClick()
+            Assert.True(item.TextItalic AndAlso item.TextUnderline AndAlso item.TextBold)
+            Assert.True(f.Text_Italic_ToolStripButton.Checked AndAlso f.Text_Underline_ToolStripButton.Checked)
 
             f.ReportHF_ToolStripButton.PerformClick()
             f.PageHF_ToolStripButton.PerformClick()

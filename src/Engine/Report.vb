@@ -23,6 +23,7 @@ Namespace Global.VelvatorCollectorEngine
         End Property
 
         Protected Sub SetField(Of T)(ByRef field As T, ByVal value As T, ByVal name As String)
+            If Collections.Generic.EqualityComparer(Of T).Default.Equals(field, value) Then Return
             If Not m_DisableEvents Then RaiseEvent PropertyChangingEvent(Me, New PropertyChangingEventArgs(name))
             field = value
             If Not m_DisableEvents Then RaiseEvent PropertyChangedEvent(Me, New PropertyChangedEventArgs(name))
