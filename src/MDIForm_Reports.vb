@@ -243,9 +243,12 @@ Public Class MDIForm_Reports
                     Dim IT As ReportItem = Me.ReportCtrl.OurCurrItem.Item
 
 
-                    ' Assigning Checked raises CheckedChanged whenever the value differs. That
-                    ' calls SetTextFont with the toolbar exactly as it stands at that moment,
-                    ' part-way through this update.
+                    ' Assigning Checked raises CheckedChanged whenever the value differs. While
+                    ' the toolbar is brought into line with the item, SetTextFont writes nothing;
+                    ' then ReportCtrl takes the item's style, which the toolbar now shows, for the
+                    ' next new item. The item's own values are passed, so a font that the list
+                    ' lacks (the box cannot show it) is not replaced on the item.
+                    m_RefreshingTextToolbar = True
                     Me.Text_Bold_ToolStripButton.Checked = IT.TextBold
                     Me.Text_Italic_ToolStripButton.Checked = IT.TextItalic
                     Me.Text_Underline_ToolStripButton.Checked = IT.TextUnderline
@@ -253,6 +256,8 @@ Public Class MDIForm_Reports
 
                     Me.Text_FontName_ToolStripComboBox.Text = IT.TextFontName
                     Me.Text_FontSize_ToolStripComboBox.Text = IT.TextFontSize.ToString
+                    m_RefreshingTextToolbar = False
+                    Me.ReportCtrl.SetTextFont(IT.TextBold, IT.TextItalic, IT.TextUnderline, IT.TextStrikeout, IT.TextFontName, IT.TextFontSize)
                 End If
 
             End If
@@ -577,7 +582,9 @@ Public Class MDIForm_Reports
     Private Sub Text_FontSize_ToolStripComboBox_Validated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Text_FontSize_ToolStripComboBox.Validated
         Call SetTextFont()
     End Sub
+    Private m_RefreshingTextToolbar As Boolean
     Private Sub SetTextFont()
+        If m_RefreshingTextToolbar Then Return
         Try
 
             Dim SZ As Double = 0.6

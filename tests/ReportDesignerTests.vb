@@ -139,6 +139,30 @@ Public Class ReportDesignerTests
     End Sub
 
     <Fact>
+    Public Sub SelectingItems_ShowsEachItemsTextStyleAndLeavesItAsItWas()
+        Using main As New Form_Main
+            Dim f As MDIForm_Reports = OpenDesigner(main)
+            Dim font As String = f.Text_FontName_ToolStripComboBox.Items(1).ToString
+            Dim styled As New ReportItem(ReportItem.ItemTypes.Text) With {.X = 1, .Width = 2, .Heigth = 1, .TextBold = True, .TextItalic = True, .TextStrikeout = True, .TextFontName = font, .TextFontSize = 1.5}
+            Dim plain As New ReportItem(ReportItem.ItemTypes.Text) With {.X = 5, .Width = 2, .Heigth = 1, .TextFontName = "", .TextFontSize = 0.6}
+            Detail.Items.Add(styled)
+            Detail.Items.Add(plain)
+            Paint(f.ReportCtrl)
+            For Each it As ReportItem In {styled, plain, styled, plain}
+                Dim ip As ReportCtrl_ItemPart = Part(f, Detail).ItemParts_Find(it)
+                Mouse(f.ReportCtrl, "OnMouseDown", New Point(ip.SelectableRect.X + 2, ip.SelectableRect.Y + 2))
+                Mouse(f.ReportCtrl, "OnMouseUp", New Point(ip.SelectableRect.X + 2, ip.SelectableRect.Y + 2))
+                Assert.Same(it, f.ReportCtrl.OurCurrItem.Item)
+                Assert.Equal(it.TextItalic, f.Text_Italic_ToolStripButton.Checked)
+                Assert.Equal(it.TextFontSize.ToString, f.Text_FontSize_ToolStripComboBox.Text)
+                Assert.Equal({True, True, False, True, 1.5}, New Object() {styled.TextBold, styled.TextItalic, styled.TextUnderline, styled.TextStrikeout, styled.TextFontSize})
+                Assert.Equal({False, False, False, False, 0.6}, New Object() {plain.TextBold, plain.TextItalic, plain.TextUnderline, plain.TextStrikeout, plain.TextFontSize})
+                Assert.Equal({font, ""}, {styled.TextFontName, plain.TextFontName})
+            Next
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub GroupsDialog_AddsGroupsWithFieldsAndDeletesThem()
         Using d As New ReportGroupsDlg With {.OurCollector = c, .OurReport = r}
             d.Show()
