@@ -114,6 +114,7 @@ Public Class CtrlSelect
         RemoveHandler c.mySelectValuesChanged, New SyriLin.CtrlSelectOneProp.mySelectValuesChangedEventHandler(AddressOf Me.myOnSelectValuesChanged)
         Me.TableLayoutPanel1.Controls.Remove(c)
         c.myCollector = Nothing
+        c.Dispose()
     End Sub
 
     Private Function AddCtrl() As CtrlSelectOneProp

@@ -164,16 +164,16 @@ Public Class CtrlSelectOneProp
         End Get
         Set(ByVal Value As Boolean)
             ' The height changes only when the value actually changes, so setting the same value
-            ' twice does not add the tree height twice.
+            ' twice does not change it by the tree height twice.
             If (Value <> Me.m_WithoutValues) Then
                 Me.m_WithoutValues = Value
                 Me.TreeView_Values.Visible = Not Value
                 Me.ToolStripButton_Delete.Visible = Not Value
                 If Value Then
-                    Height += Me.TreeView_Values.Height
+                    Height -= Me.TreeView_Values.Height
                     Me.ToolStripLabel_Caption.Text = My.Resources.CtrlSelectOneProp_NewFilter
                 Else
-                    Height -= Me.TreeView_Values.Height
+                    Height += Me.TreeView_Values.Height
                 End If
             End If
         End Set

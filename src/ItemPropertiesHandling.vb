@@ -107,7 +107,7 @@ Friend Class ItemProperty_Description
         MyBase.FillAttributes(attributeList)
 
         attributeList.Add(New DisplayNameAttribute(m_ItemProperty.Name))
-        attributeList.Add(New CategoryAttribute(m_ItemProperty.Group.Name))
+        If Not m_ItemProperty.Group Is Nothing Then attributeList.Add(New CategoryAttribute(m_ItemProperty.Group.Name))
         attributeList.Add(New TypeConverterAttribute(GetType(ItemProperty_TypeConverter)))
     End Sub
 

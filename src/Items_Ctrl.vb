@@ -388,6 +388,7 @@ Public Class Items_Ctrl
         ' OnlyChangedName is always False here.
         RaiseEvent ourOnCurrentChangeEvent(Me, myCurrent, False)
         FillPictures()
+        Me.Stat_Calculate()
 
         Try
             ' Blocks TextBox_Description_LostFocus while the text is set from code, so the shown
@@ -405,7 +406,7 @@ Public Class Items_Ctrl
     Public Sub RefreshDescription()
         Try
             Me.m_BlockTextBox = True
-            If Not Me.m_Items Is Nothing AndAlso Me.ListView_Items.SelectedIndices.Count > 0 Then
+            If Not Me.m_Items Is Nothing AndAlso Me.ListView_Items.SelectedIndices.Count > 0 AndAlso Me.ListView_Items.SelectedIndices(0) < Me.m_Items.Count Then
                 TextBox_Description.Text = Me.m_Items(Me.ListView_Items.SelectedIndices(0)).Description
             Else
                 TextBox_Description.Text = ""
@@ -453,7 +454,7 @@ Public Class Items_Ctrl
 
             If m_BlockTextBox Then Exit Sub
 
-            If Not Me.m_Items Is Nothing AndAlso Me.ListView_Items.SelectedIndices.Count > 0 Then
+            If Not Me.m_Items Is Nothing AndAlso Me.ListView_Items.SelectedIndices.Count > 0 AndAlso Me.ListView_Items.SelectedIndices(0) < Me.m_Items.Count Then
                 If ourCollector.IsReadOnly Then
                     RefreshDescription()
                 Else
@@ -566,6 +567,7 @@ Public Class Items_Ctrl
                 Dim NewOne As Item
                 If e.NewIndex < ourCollector.Items.Count Then
                     NewOne = ourCollector.Items(e.NewIndex)
+                    If Me.m_Items Is Nothing Then Me.m_Items = New List(Of Item)
                     Me.ourItems.Add(NewOne)
                 End If
                 Me.Fill()
@@ -589,10 +591,11 @@ Public Class Items_Ctrl
             If Me.ListView_Items.SelectedIndices.Count > 0 Then
                 Dim txt As String = System.String.Format(My.Resources.CtrlItem_Item_Delete, Me.ListView_Items.SelectedIndices.Count)
                 If MessageBox.Show(Me, txt, "", MessageBoxButtons.YesNo, MessageBoxIcon.Stop, MessageBoxDefaultButton.Button2) = DialogResult.Yes Then
-                    ' Walks the selected indices from the highest down, so removing an item from
-                    ' ourItems does not shift the index of those still to be removed.
-                    For a As Int32 = Me.ListView_Items.SelectedIndices.Count - 1 To 0 Step -1
-                        Dim x As Item = m_Items(Me.ListView_Items.SelectedIndices(a))
+                    ' The selected items, without the placeholder row, are taken before any is
+                    ' removed, because each removal refills the grid and clears the selection.
+                    Dim sel As List(Of Item) = myGetSelected()
+                    For a As Int32 = sel.Count - 1 To 0 Step -1
+                        Dim x As Item = sel(a)
                         Me.ourItems.Remove(x)
                         ' Removing from the collector raises ItemDeleted, which refills the grid.
                         ourCollector.Items.Remove(x)
@@ -652,6 +655,7 @@ Public Class Items_Ctrl
             With New ItemShowProps_Ctrl
                 .myCollector = Me.ourCollector
                 .ShowDialog(Me)
+                .Dispose()
             End With
             Fill()
         Catch ex As Exception
@@ -795,7 +799,13 @@ Public Class Items_Ctrl
             If Picture_Size < 50 Then Picture_Size = 50
         End If
         FlowLayoutPanel_Pictures.SuspendLayout()
-        Me.FlowLayoutPanel_Pictures.Controls.Clear()
+        ' The shown pictures and their controls are released; disposing a control also takes it
+        ' out of the panel.
+        Do While Me.FlowLayoutPanel_Pictures.Controls.Count > 0
+            Dim old As ItemPicture_Ctrl = Me.FlowLayoutPanel_Pictures.Controls(0)
+            If Not old.PictureBox1.Image Is Nothing Then old.PictureBox1.Image.Dispose()
+            old.Dispose()
+        Loop
         Me.Picture_Current = Nothing
         Dim w As Item = myGetCurrent()
         If Not w Is Nothing Then
@@ -846,15 +856,16 @@ Public Class Items_Ctrl
         If Not w Is Nothing Then
             Try
 
-                Dim op As New OpenFileDialog
-                op.DereferenceLinks = True
-                op.Filter = My.Resources.CtrlItem_Pictures_Filtr
-                op.Multiselect = True
-                op.Title = My.Resources.CtrlItem_Pictures_Title
-                If op.ShowDialog(Me) <> Windows.Forms.DialogResult.OK Then Exit Sub
-                For Each f As String In op.FileNames
-                    w.SubDir_AddPicture(f)
-                Next
+                Using op As New OpenFileDialog
+                    op.DereferenceLinks = True
+                    op.Filter = My.Resources.CtrlItem_Pictures_Filtr
+                    op.Multiselect = True
+                    op.Title = My.Resources.CtrlItem_Pictures_Title
+                    If op.ShowDialog(Me) <> Windows.Forms.DialogResult.OK Then Exit Sub
+                    For Each f As String In op.FileNames
+                        w.SubDir_AddPicture(f)
+                    Next
+                End Using
             Catch ex As Exception
                 MessageBox.Show(Me, ex.Message)
             End Try
@@ -920,7 +931,7 @@ Public Class Items_Ctrl
             If MessageBox.Show(Me, a, "", MessageBoxButtons.YesNo, MessageBoxIcon.Stop, MessageBoxDefaultButton.Button2) = DialogResult.Yes Then
                 ' A picture from AdditionalPictures is only removed from its item. A picture from
                 ' the subdirectory is deleted from disk, and the folder is deleted too once it
-                ' holds no files or subfolders. Errors are ignored.
+                ' holds no files or subfolders. Errors are shown.
                 If Not Me.Picture_Current.myItemPicture Is Nothing Then
                     Me.Picture_Current.myItemPicture.Item.AdditionalPictures.Remove(Me.Picture_Current.myItemPicture)
                 Else
@@ -937,6 +948,7 @@ Public Class Items_Ctrl
                 Me.Picture_Current = Nothing
             End If
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
     End Sub
 

@@ -92,6 +92,8 @@ Public Class ItemsWindowExtrasTests
             Assert.Null(pics(0).myItemPicture)
             Assert.Same(zloty.AdditionalPictures(0), pics(1).myItemPicture)
             Assert.Equal(2, zloty.NoOfPictures)
+            SelectRow(f.CtrlItem_Items.ListView_Items, 1 - f.myItems.IndexOf(zloty))
+            Assert.True(pics.All(Function(p) p.IsDisposed))
         End Using
     End Sub
 

@@ -73,6 +73,18 @@ Public Class ItemsWindowTests
             f.CtrlItem_Items.HideToolStripMenuItem.PerformClick()
             Assert.DoesNotContain("Zloty", Names(f))
             Assert.Equal(5, c.Items.Count)
+
+            list.SelectedIndices.Clear()
+            For Each row As Integer In {0, 1, list.VirtualListSize - 1}
+                list.SelectedIndices.Add(row)
+            Next
+            Using yes As New Timer With {.Interval = 50}
+                AddHandler yes.Tick, Sub() Application.OpenForms.Cast(Of Form).Last().DialogResult = DialogResult.Yes
+                yes.Start()
+                f.CtrlItem_Items.ToolStripButton_Item_Delete.PerformClick()
+            End Using
+            Assert.Equal(3, c.Items.Count)
+            Assert.Equal(2, Names(f).Length)
         End Using
     End Sub
 
@@ -91,6 +103,7 @@ Public Class ItemsWindowTests
         Assert.Equal("10", yearRow.GetValue(c.Items(0)))
         yearRow.SetValue(c.Items(0), "")
         Assert.Null(c.Items(0).GetValue(year))
+        Assert.IsType(Of ItemProperty_TypeConverter)(New ItemProperty_Description(New ItemProperty With {.Name = "Loose"}).Converter)
     End Sub
 
     <Fact>
@@ -148,6 +161,11 @@ Public Class ItemsWindowTests
             Assert.Equal("Sum = 19", f.ToolStripStatusLabel_Sum.Text)
             Assert.Equal("Average = 9.5", f.ToolStripStatusLabel_Avg.Text.Replace(",", "."))
             Assert.Equal("All items: 3", f.ToolStripStatusLabel_AllItems.Text)
+            f.CtrlItem_Items.ListView_Items.SelectedIndices.Add(1)
+            f.CtrlItem_Items.ListView_Items.SelectedIndices.Add(2)
+            Assert.Equal("Count = 1", f.ToolStripStatusLabel_Count.Text)
+            Assert.Equal("Sum = 10", f.ToolStripStatusLabel_Sum.Text)
+            f.CtrlItem_Items.ListView_Items.SelectedIndices.Clear()
             Raise(f.CtrlItem_Items.ListView_Items, "OnColumnClick", New ColumnClickEventArgs(1))
             Assert.Equal({"Yen", "Zloty", "Grosz"}, Names(f))
             Raise(f.CtrlItem_Items.ListView_Items, "OnColumnClick", New ColumnClickEventArgs(0))
