@@ -64,9 +64,11 @@ Public Class MDIForm_Reports
         ' A global-scope tab stays in the grid whatever object is selected, until it is removed.
         Me.PropertyGrid.PropertyTabs.AddTabType(GetType(ItemProperty_Tab), ComponentModel.PropertyTabScope.Global)
 
-        For Each F As FontFamily In (New InstalledFontCollection).Families
-            Me.Text_FontName_ToolStripComboBox.Items.Add(F.Name)
-        Next
+        Using fonts As New InstalledFontCollection
+            For Each F As FontFamily In fonts.Families
+                Me.Text_FontName_ToolStripComboBox.Items.Add(F.Name)
+            Next
+        End Using
         Me.Text_FontName_ToolStripComboBox.Text = "Arial"
 
         With Me.Text_FontSize_ToolStripComboBox.Items

@@ -623,14 +623,15 @@ Public Class ReportCtrl
         If Not m_Kursor Is Nothing Then
             m_Kursor.Hide()
             m_Kursor.NaszParent = Nothing
+            m_Kursor.Dispose()
             m_Kursor = Nothing
         End If
     End Sub
 
     ''' <summary>
     ''' This child control paints the tool bitmap next to the pointer. It forwards presses and
-    ''' releases to the designer, so a click landing on the image still acts as a click on the
-    ''' designer.
+    ''' releases to the designer at the same place in the designer's coordinates, so a click
+    ''' landing on the image still acts as a click on the designer.
     ''' </summary>
     Private Class ReportCtrl_Kursor
         Inherits System.Windows.Forms.Control
@@ -674,13 +675,13 @@ Public Class ReportCtrl
 
         Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
             If Not _Parent Is Nothing Then
-                _Parent.OnMouseDown(e)
+                _Parent.OnMouseDown(New MouseEventArgs(e.Button, e.Clicks, e.X + Left, e.Y + Top, e.Delta))
             End If
         End Sub
 
         Protected Overrides Sub OnMouseUp(ByVal e As MouseEventArgs)
             If Not _Parent Is Nothing Then
-                _Parent.OnMouseUp(e)
+                _Parent.OnMouseUp(New MouseEventArgs(e.Button, e.Clicks, e.X + Left, e.Y + Top, e.Delta))
             End If
         End Sub
 
@@ -872,6 +873,7 @@ Public Class ReportCtrl
             Dim p As New Pen(Color.Black)
             p.DashStyle = Drawing2D.DashStyle.Dot
             e.Graphics.DrawLine(p, m_ReportPart.ClientRect.Left, y, m_ReportPart.ClientRect.Right, y)
+            p.Dispose()
         End If
     End Sub
 

@@ -218,6 +218,7 @@ Friend Class ReportCtrl_ReportPart
                 While Me.SectionParts.Count > 0
                     Sections_DeleteSectionPart(Me.SectionParts(0))
                 End While
+                Me.PrintDocument.Dispose()
             End If
 
             m_Report = Nothing
@@ -291,6 +292,8 @@ Friend Class ReportCtrl_ReportPart
             ppd.StartPosition = Windows.Forms.FormStartPosition.Manual
             ppd.WindowState = form.WindowState
             ppd.ShowDialog(form)
+            ppd.Dispose()
+            rep.Dispose()
         Catch ex As Exception
             Windows.Forms.MessageBox.Show(parent, ex.Message)
         End Try
@@ -303,6 +306,8 @@ Friend Class ReportCtrl_ReportPart
             Dim ppd As New Windows.Forms.PrintDialog
             ppd.Document = rep.PrintDocument
             If ppd.ShowDialog(parent) = Windows.Forms.DialogResult.OK Then rep.PrintDocument.Print()
+            ppd.Dispose()
+            rep.Dispose()
         Catch ex As Exception
             Windows.Forms.MessageBox.Show(parent, ex.Message)
         End Try

@@ -211,7 +211,8 @@ Friend Class ReportCtrl_ItemPart
                             End If
                         Else
                             If DesignMode Then
-                                Txt = Me.Item.ItemProperty.ToString
+                                ' Without a property the item's own name is shown, as in print.
+                                If Me.Item.ItemProperty Is Nothing Then Txt = Me.Item.Name Else Txt = Me.Item.ItemProperty.ToString
                             ElseIf Not Me.ReportPart.PrintCurrItem Is Nothing Then
                                 If Me.Item.ItemProperty Is Nothing Then
                                     ' With no property set, the item's own name is printed.
@@ -335,13 +336,22 @@ Friend Class ReportCtrl_ItemPart
                             If Not String.IsNullOrEmpty(Me.ReportPart.PrintCurrItem.SubDir) Then
                                 Dim dir As String = Me.ReportPart.PrintCurrItem.SubDir_FullPath()
                                 If IO.Directory.Exists(dir) Then
-                                    ' Only the first file in the order GetFiles returns is
-                                    ' shown.
+                                    ' Only the first file in the order GetFiles returns that
+                                    ' loads as a picture is shown; Image.FromFile throws
+                                    ' OutOfMemoryException for a file that is none.
                                     Dim fns() As String = IO.Directory.GetFiles(dir)
-                                    If fns.Length > 0 Then
+                                    Dim first As Image = Nothing
+                                    For Each fn As String In fns
+                                        Try
+                                            first = Image.FromFile(fn)
+                                            Exit For
+                                        Catch ex As OutOfMemoryException
+                                        End Try
+                                    Next
+                                    If Not first Is Nothing Then
                                         ' Image.FromFile keeps the file locked until the image
                                         ' is disposed.
-                                        Using img As Image = Image.FromFile(fns(0))
+                                        Using img As Image = first
                                             Dim imgRect As New Rectangle
                                             Dim imgRatio As Double = CDbl(img.Width) / CDbl(img.Height)
                                             'Zoom bild
@@ -699,6 +709,10 @@ Friend Class ReportCtrl_SectionPart
                         If b.ReportItem.DisableEvents Then
                             GetType(ReportItem).GetProperty(b.ReportItemPropertyName).SetValue(b.ReportItem, b.PrevValue, Nothing)
                         End If
+                    Next
+                    ' The flags are cleared only once every binding is restored, because several
+                    ' bindings can share one report item.
+                    For Each b As ReportBinding In Me.ReportPart.Report.Bindings
                         b.ReportItem.DisableEvents = False
                     Next
                 End If

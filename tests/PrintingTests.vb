@@ -107,6 +107,7 @@ Public Class PrintingTests
         Assert.Equal({Color.Red, Color.Yellow, Color.Blue, Color.Orange, Color.Yellow, Color.Lime, Color.Lime, Color.Orange, Color.Purple}.Select(Function(k) k.ToArgb), Bars(pages(0)))
         Assert.Equal(2, TextLines(pages(0), 0.45, 0.55))
         Assert.Equal(Color.White, detail.FillColor1)
+        Assert.Equal(Color.White, detail.FillColor2)
     End Sub
 
     <Fact>
@@ -150,6 +151,25 @@ Public Class PrintingTests
             expected.AddRange(items.Where(Function(i) i.GetValue(country) Is country.ValuesMain(g)).Select(Function(i) CType(i.GetValue(colour).Value, Color).ToArgb))
         Next
         Assert.Equal(expected, printed)
+    End Sub
+
+    <Fact>
+    Public Sub Printing_DrawsTheRecordsPictureAndPassesOverFilesThatAreNone()
+        r.Sections.Clear()
+        Dim s As New ReportSection(ReportSection.SectionTypes.Detail) With {.Height = 1}
+        r.Sections.Add(s)
+        s.Items.Add(New ReportItem(ReportItem.ItemTypes.Picture) With {.Width = 15, .Heigth = 0.8, .BorderColor = Color.White})
+        Dim dir As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
+        c.Save(IO.Directory.CreateDirectory(dir).FullName & "/c.col")
+        Dim items As New List(Of Item) From {AddItem("Text", 0, 0), AddItem("Picture", 0, 0)}
+        items(0).SubDir = "t"
+        IO.File.WriteAllText(IO.Directory.CreateDirectory(items(0).SubDir_FullPath).FullName & "/notes.txt", "no picture")
+        items(1).SubDir = "p"
+        Using b As New Bitmap(100, 4), g As Graphics = Graphics.FromImage(b)
+            g.Clear(Color.Blue)
+            b.Save(IO.Directory.CreateDirectory(items(1).SubDir_FullPath).FullName & "/coin.png")
+        End Using
+        Assert.Contains(Color.Blue.ToArgb, Bars(PrintPages(items).Single()))
     End Sub
 
     <Fact>

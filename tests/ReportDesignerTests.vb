@@ -98,6 +98,8 @@ Public Class ReportDesignerTests
             Mouse(f.ReportCtrl, "OnMouseUp", New Point(ip.SelectableRect.X + 2, ip.SelectableRect.Y + 2))
             Assert.Equal(2, Detail.Items.Count)
             Assert.DoesNotContain(field, Detail.Items)
+            Detail.Items.Add(New ReportItem(ReportItem.ItemTypes.SmallText))
+            Paint(f.ReportCtrl)
         End Using
     End Sub
 
