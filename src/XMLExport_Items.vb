@@ -224,6 +224,7 @@ Public Class XMLExport_Items
             dialog.CheckFileExists = False
             dialog.FileName = TextBox_Filename.Text
             If dialog.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then TextBox_Filename.Text = dialog.FileName
+            dialog.Dispose()
         Catch ex As Exception
             MessageBox.Show(Me, ex.Message)
         End Try

@@ -39,6 +39,7 @@ Public Class XMLExport_Properties
             If SaveFileDlg.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                 Me.TextBox_Filename.Text = SaveFileDlg.FileName
             End If
+            SaveFileDlg.Dispose()
         Catch ex As Exception
             MessageBox.Show(Me, ex.Message)
         End Try

@@ -4,19 +4,22 @@ Public Class XMLImport_Items
                                          ByVal col As VelvatorCollectorEngine.Collector) As Boolean
 
         Try
-            Dim strm As New OpenFileDialog
-            strm.Filter = My.Resources.XMLImport_doOpen_Filtr
-            strm.CheckFileExists = True
-            strm.Title = My.Resources.XMLImport_doOpen_Title
-            strm.DereferenceLinks = True
-            strm.InitialDirectory = System.Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
+            Using strm As New OpenFileDialog
+                strm.Filter = My.Resources.XMLImport_doOpen_Filtr
+                strm.CheckFileExists = True
+                strm.Title = My.Resources.XMLImport_doOpen_Title
+                strm.DereferenceLinks = True
+                strm.InitialDirectory = System.Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
 
-            If strm.ShowDialog(parent) <> DialogResult.OK Then Return False
+                If strm.ShowDialog(parent) <> DialogResult.OK Then Return False
 
-            ' Both properties are set before ShowDialog, so the combo list and the file name are
-            ' ready when Load reads the file.
-            Return New XMLImport_Items With {.myCollector = col, _
-                                            .myFileName = strm.FileName}.ShowDialog(parent) = DialogResult.OK
+                ' Both properties are set before ShowDialog, so the combo list and the file name are
+                ' ready when Load reads the file.
+                Using dlg As New XMLImport_Items With {.myCollector = col, _
+                                                       .myFileName = strm.FileName}
+                    Return dlg.ShowDialog(parent) = DialogResult.OK
+                End Using
+            End Using
 
         Catch ex As Exception
 
@@ -137,7 +140,8 @@ Public Class XMLImport_Items
                 ' The file is opened and read again here rather than imported from the grid rows.
                 Using tmp As Xml.XmlReader = Xml.XmlReader.Create(Me.myFileName)
                     tmp.ReadStartElement("VelvatorCollection")
-                    Do While (Not tmp.NodeType = Xml.XmlNodeType.EndElement)
+                    ' An empty root element leaves the reader at the end of the file.
+                    Do While Not tmp.EOF AndAlso (Not tmp.NodeType = Xml.XmlNodeType.EndElement)
 
                         If tmp.NodeType = Xml.XmlNodeType.Element AndAlso tmp.Name = "Item" Then
 

@@ -14,22 +14,24 @@ Public Class XMLImport_Properties
     ''' </summary>
     Public Shared Function myStartDialog(ByVal parent As Control, ByVal col As VelvatorCollectorEngine.Collector) As Boolean
         Try
-            Dim myOFD As OpenFileDialog = New OpenFileDialog()
-            myOFD.Filter = My.Resources.XMLImport_doOpen_Filtr
-            myOFD.CheckFileExists = True
-            myOFD.Title = My.Resources.XMLImport_doOpen_Title
-            myOFD.DereferenceLinks = True
-            myOFD.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
+            Using myOFD As OpenFileDialog = New OpenFileDialog()
+                myOFD.Filter = My.Resources.XMLImport_doOpen_Filtr
+                myOFD.CheckFileExists = True
+                myOFD.Title = My.Resources.XMLImport_doOpen_Title
+                myOFD.DereferenceLinks = True
+                myOFD.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
 
-            If (myOFD.ShowDialog(parent) <> Windows.Forms.DialogResult.OK) Then
-                Return False
-            End If
-            Dim dlg As XMLImport_Properties = New XMLImport_Properties()
-            ' Set the collector before showing the dialog, because this setter fills the AppendTo
-            ' choices that Load passes to myAddProperty.
-            dlg.myCollector = col
-            dlg.myFileName = myOFD.FileName
-            Return (dlg.ShowDialog(parent) = Windows.Forms.DialogResult.OK)
+                If (myOFD.ShowDialog(parent) <> Windows.Forms.DialogResult.OK) Then
+                    Return False
+                End If
+                Using dlg As XMLImport_Properties = New XMLImport_Properties()
+                    ' Set the collector before showing the dialog, because this setter fills the
+                    ' AppendTo choices that Load passes to myAddProperty.
+                    dlg.myCollector = col
+                    dlg.myFileName = myOFD.FileName
+                    Return (dlg.ShowDialog(parent) = Windows.Forms.DialogResult.OK)
+                End Using
+            End Using
         Catch ex As Exception
             MessageBox.Show(parent, ex.Message)
         End Try

@@ -166,5 +166,12 @@ Public Class ExchangeTests
         Assert.Same(land.ValuesMain(1).Children.Single(), zloty.GetValue(land))
         Assert.Equal({"Mine", "Import"}, b.ItemPropertyGroups.Select(Function(x) x.Name))
         Assert.Equal({"Year", "Colour"}, b.ItemPropertyGroups(1).Properties.Select(Function(p) p.Name))
+
+        Dim empty As String = Path.Combine(dir, "empty.xml")
+        File.WriteAllText(empty, "<VelvatorCollection/>")
+        Using d As New XMLImport_Items With {.myCollector = b, .myFileName = empty}
+            RunDialog(d, AddressOf d.OK_Button.PerformClick)
+        End Using
+        Assert.Single(b.Items)
     End Sub
 End Class
