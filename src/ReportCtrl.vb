@@ -31,9 +31,10 @@ Public Class ReportCtrl
             Return m_Report
         End Get
         Set(ByVal Value As Report)
-            ' The old report part is disposed before a new one is built. With Nothing, no part
-            ' exists and painting and hit-testing skip the report.
+            ' The selection is cleared and the old report part is disposed before a new one is
+            ' built. With Nothing, no part exists and painting and hit-testing skip the report.
             If Not m_Report Is Value Then
+                OurCurrItem = Nothing
                 If Not m_ReportPart Is Nothing Then
                     m_ReportPart.Dispose()
                     m_ReportPart = Nothing

@@ -273,6 +273,7 @@ Friend Class ReportCtrl_ReportPart
         p1 = New Drawing.PointF(MarginRect.Right, PaperRect.Top)
         p2 = New Drawing.PointF(MarginRect.Right, PaperRect.Bottom)
         Me.Graphics.DrawLine(pen, p1, p2)
+        pen.Dispose()
     End Sub
 
     ''' <summary>

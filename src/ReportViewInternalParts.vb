@@ -193,6 +193,7 @@ Friend Class ReportCtrl_ItemPart
                         Dim pen As Pen
                         Dim fnt As Font
                         Dim fs As FontStyle
+                        Dim ff As FontFamily = Nothing
 
                         If Me.Item.ItemType = ReportItem.ItemTypes.BigText Then
                             Txt = Me.Item.Text
@@ -240,9 +241,11 @@ Friend Class ReportCtrl_ItemPart
                                 bsh = New Drawing2D.LinearGradientBrush(Me.ClientRectOrg, Me.Item.FillColor1, Me.Item.FillColor2, Me.Item.FillMode)
                             End If
                             .Graphics.FillRectangle(bsh, r)
+                            bsh.Dispose()
                         End If
                         pen = New Pen(Me.Item.BorderColor)
                         .Graphics.DrawRectangle(pen, r)
+                        pen.Dispose()
 
                         'Text
                         If Me.Item.TextColor1 = Me.Item.TextColor2 OrElse _
@@ -262,7 +265,7 @@ Friend Class ReportCtrl_ItemPart
                         If Me.Item.TextStrikeout Then fs += FontStyle.Strikeout
                         If Me.Item.TextUnderline Then fs += FontStyle.Underline
                         Try
-                            Dim ff As New FontFamily(Me.Item.TextFontName)
+                            ff = New FontFamily(Me.Item.TextFontName)
                             Dim s As Double = (.Scale * Me.Item.TextFontSize * 10)
                             ' Scales the size so that ascent plus descent, not the em square,
                             ' matches the requested height. Example: 0.5 at scale 1 gives 5
@@ -283,6 +286,10 @@ Friend Class ReportCtrl_ItemPart
 
 
                         .Graphics.DrawString(Txt, fnt, bsh, r)
+                        ' The report's field font stays; everything made here is released.
+                        If Not fnt Is .FieldFont Then fnt.Dispose()
+                        If Not ff Is Nothing Then ff.Dispose()
+                        bsh.Dispose()
 
                     Case ReportItem.ItemTypes.Line
                         Dim pen As Pen = New Pen(Me.Item.BorderColor)
@@ -291,6 +298,7 @@ Friend Class ReportCtrl_ItemPart
                         .Graphics.DrawLine(pen, _
                          Me.ClientRectOrg.Left, Me.ClientRectOrg.Top, _
                          Me.ClientRectOrg.Right, Me.ClientRectOrg.Bottom)
+                        pen.Dispose()
 
                     Case ReportItem.ItemTypes.Rectangle
                         Dim bsh As Brush
@@ -305,9 +313,11 @@ Friend Class ReportCtrl_ItemPart
                                 bsh = New Drawing2D.LinearGradientBrush(Me.ClientRectOrg, Me.Item.FillColor1, Me.Item.FillColor2, Me.Item.FillMode)
                             End If
                             .Graphics.FillRectangle(bsh, r)
+                            bsh.Dispose()
                         End If
                         Dim pen As Pen = New Pen(Me.Item.BorderColor)
                         .Graphics.DrawRectangle(pen, r)
+                        pen.Dispose()
                     Case ReportItem.ItemTypes.Image
                         Dim bsh As Brush
 
@@ -321,6 +331,7 @@ Friend Class ReportCtrl_ItemPart
                                 bsh = New Drawing2D.LinearGradientBrush(Me.ClientRectOrg, Me.Item.FillColor1, Me.Item.FillColor2, Me.Item.FillMode)
                             End If
                             .Graphics.FillRectangle(bsh, r)
+                            bsh.Dispose()
                         End If
                         Dim pen As Pen = New Pen(Me.Item.BorderColor)
 
@@ -378,6 +389,7 @@ Friend Class ReportCtrl_ItemPart
                         End If
                         ' The border is drawn after the picture so it stays on top.
                         .Graphics.DrawRectangle(pen, r)
+                        pen.Dispose()
 
                     Case Else
                         Throw New ApplicationException("Internal error: unknown ReportItem Type!")
@@ -395,6 +407,7 @@ Friend Class ReportCtrl_ItemPart
                     Dim pen As Pen = New Pen(Color.Blue, 1)
                     pen.DashStyle = Drawing2D.DashStyle.Dot
                     .Graphics.DrawRectangle(pen, r2)
+                    pen.Dispose()
 
                     'punkte zum skalieren (links oben/rechts Mitte/unten Mitte)
                     Dim selectablePoint As Rectangle
@@ -422,6 +435,7 @@ Friend Class ReportCtrl_ItemPart
                             Dim selectablePen As Pen = New Pen(Color.Gray)
                             selectablePen.DashStyle = Drawing2D.DashStyle.Dot
                             .Graphics.DrawRectangle(selectablePen, r)
+                            selectablePen.Dispose()
                         End With
                 End Select
             End If
@@ -595,12 +609,13 @@ Friend Class ReportCtrl_SectionPart
 
     Public Function HeaderHeight() As Double
         ' Must match the header font in DrawSection.
-        Dim f As Font = New Font("Arial", CSng(Me.ReportPart.Scale * 15), FontStyle.Regular)
-        Dim r As New Rectangle
-        r.X = Me.ReportPart.MarginRect.Left
-        r.Y = Me.Y
+        Using f As Font = New Font("Arial", CSng(Me.ReportPart.Scale * 15), FontStyle.Regular)
+            Dim r As New Rectangle
+            r.X = Me.ReportPart.MarginRect.Left
+            r.Y = Me.Y
 
-        Return Me.ReportPart.Graphics.MeasureString(Me.m_Section.ToString(), f, r.Location, StringFormat.GenericDefault).Height
+            Return Me.ReportPart.Graphics.MeasureString(Me.m_Section.ToString(), f, r.Location, StringFormat.GenericDefault).Height
+        End Using
 
     End Function
     ''' <summary>
@@ -654,7 +669,9 @@ Friend Class ReportCtrl_SectionPart
                         Color.Black)
                     .Graphics.FillRectangle(bsh, r)
                     .Graphics.DrawString(Me.m_Section.ToString(), f, Brushes.White, r.Location)
+                    bsh.Dispose()
                 End If
+                f.Dispose()
 
                 y += r.Height
             Else
