@@ -85,7 +85,7 @@ Public Class CtrlSelect
     ''' A property picked in the spare bottom row moves to the last row if it has no group,
     ''' otherwise to a new row. The spare row is then reset to take the next pick.
     ''' </summary>
-    Private Sub CtrlSelectOneProp1_myOnGroupChanged(ByVal sender As CtrlSelectOneProp, ByVal e As EventArgs) Handles CtrlSelectOneProp_Bottom.myGroupChanged
+    Private Sub CtrlSelectOneProp_Bottom_myGroupChanged(ByVal sender As CtrlSelectOneProp, ByVal e As EventArgs) Handles CtrlSelectOneProp_Bottom.myGroupChanged
         If sender.myCurrentProp IsNot Nothing Then
             Dim aTarget As CtrlSelectOneProp = Nothing
             If Me.TableLayoutPanel1.Controls.Count > 0 Then

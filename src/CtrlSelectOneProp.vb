@@ -360,7 +360,7 @@ Public Class CtrlSelectOneProp
         Next
     End Sub
 
-    Private Sub ToolStripButton1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButton_Delete.Click
+    Private Sub ToolStripButton_Delete_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButton_Delete.Click
         Try
             ' Clearing the selection empties the tree and raises myGroupChanged through the
             ' SelectedValueChanged handler.
@@ -409,8 +409,8 @@ Public Class CtrlSelectOneProp
         End If
     End Sub
 
-    Private Sub CheckRecur(ByVal tv As TreeNode, ByVal state As Boolean)
-        For Each current As TreeNode In tv.Nodes
+    Private Sub CheckRecur(ByVal parent As TreeNode, ByVal state As Boolean)
+        For Each current As TreeNode In parent.Nodes
             current.Checked = state
             If (current.Nodes.Count > 0) Then
                 Me.CheckRecur(current, state)

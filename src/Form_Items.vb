@@ -77,7 +77,7 @@ Public Class Form_Items
             End If
 
             'Default = Contains
-            Me.Search_ComboBox.SelectedIndex = 1
+            Me.Search_ComboBox.SelectedIndex = VelvatorCollectorEngine.Collector.FilterOptions.Contains
             ' Sets the edit mode from the new collector. With Nothing, the edit mode stays as it
             ' was.
             OnIsReadOnlyChanged(Me)
@@ -104,7 +104,7 @@ Public Class Form_Items
     ''' <summary>
     ''' Vorallem um der Eigenschaften Anzeige ein eigenes Tab zu zu ordnen
     ''' </summary>
-    Private Sub MDIForm_Item_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub Form_Items_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         ' Registered in Load so the tab exists before the first item is selected.
         Me.PropertyGrid1.PropertyTabs.AddTabType(GetType(SyriLin.ItemProperty_Tab), ComponentModel.PropertyTabScope.Global)
     End Sub
@@ -112,7 +112,7 @@ Public Class Form_Items
     ''' <summary>
     ''' Splitter-Positionen wiederherstellen
     ''' </summary>
-    Private Sub MDIForm_Item_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Private Sub Form_Items_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         Try
             If Not m_Collector Is Nothing Then
                 ' A distance of zero or less means none is stored, and the designer layout is
@@ -183,7 +183,7 @@ Public Class Form_Items
     ''' <summary>
     ''' Statistik in die StatusStrip schreiben
     ''' </summary>
-    Private Sub CtrlItem_Items_myOnStatisticChanged(ByVal callse As Object, ByVal Stat As SyriLin.Items_Ctrl.Statistic) Handles CtrlItem_Items.ourOnStatisticChanged
+    Private Sub CtrlItem_Items_myOnStatisticChanged(ByVal caller As Object, ByVal Stat As SyriLin.Items_Ctrl.Statistic) Handles CtrlItem_Items.ourOnStatisticChanged
 
         Dim BufferText As String
         'All Items: x

@@ -63,7 +63,7 @@ Public Class ItemPicture_Ctrl
     Private Sub ReceivedFocus()
         If Not myCtrlItem Is Nothing Then myCtrlItem.Picture_Current = Me
     End Sub
-    Private Sub TextBox1_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Name_TextBox.GotFocus
+    Private Sub Name_TextBox_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Name_TextBox.GotFocus
         ReceivedFocus()
     End Sub
 

@@ -88,9 +88,7 @@ Public Class ItemShowProps_Ctrl
                 Dim selNode As TreeNode_Property = Me.TreeView_Properties.SelectedNode
                 ' Group nodes are ignored; only property nodes can be added.
                 If (Not selNode.Prop Is Nothing) Then
-                    Dim prop As VelvatorCollectorEngine.ItemProperty = selNode.Prop
-                    Dim showprop As New VelvatorCollectorEngine.ShowProperty(Me.myCollector, prop)
-                    Me.myCollector.ShowProperties.Add(showprop)
+                    Me.myCollector.ShowProperties.Add(New VelvatorCollectorEngine.ShowProperty(Me.myCollector, selNode.Prop))
                     ' The next selection is chosen before the node is removed: next sibling, else
                     ' first property of the next group, else previous sibling, else last property
                     ' of the previous group.
@@ -125,21 +123,21 @@ Public Class ItemShowProps_Ctrl
                 If (index >= 0) Then
                     Dim i As Integer
                     Dim sh_Grp_node As TreeNode_Property = Nothing
-                    Dim finded As Integer = 0
+                    Dim found As Integer = 0
                     ' Top-level nodes follow the order of ItemPropertyGroups; the loop stops at
                     ' the matching group or at the first group that comes later.
                     For i = 0 To Me.TreeView_Properties.Nodes.Count - 1
                         sh_Grp_node = Me.TreeView_Properties.Nodes(i)
                         Dim index1 As Integer = Me.myCollector.ItemPropertyGroups.IndexOf(sh_Grp_node.Group)
                         If (index1 = index) Then
-                            finded = 1
+                            found = 1
                             Exit For
                         ElseIf (index1 > index) Then
-                            finded = 2
+                            found = 2
                             Exit For
                         End If
                     Next
-                    If (finded <> 1) Then
+                    If (found <> 1) Then
                         sh_Grp_node = New TreeNode_Property(showprop.ItemProperty.Group)
                         ' If no node matched or came later, the For loop leaves i at Nodes.Count,
                         ' for example 3 with three nodes, so Insert appends at the end.
@@ -150,20 +148,20 @@ Public Class ItemShowProps_Ctrl
                     ' Group.Properties.
                     index = sh_Grp_node.Group.Properties.IndexOf(showprop.ItemProperty)
                     If (index >= 0) Then
-                        finded = 0
+                        found = 0
                         Dim sh_Prop_node As TreeNode_Property
                         For i = 0 To sh_Grp_node.Nodes.Count - 1
                             sh_Prop_node = sh_Grp_node.Nodes(i)
                             Dim index2 As Integer = sh_Grp_node.Group.Properties.IndexOf(sh_Prop_node.Prop)
                             If (index2 = index) Then
-                                finded = 1
+                                found = 1
                                 Exit For
                             ElseIf (index2 > index) Then
-                                finded = 2
+                                found = 2
                                 Exit For
                             End If
                         Next
-                        If (finded <> 1) Then
+                        If (found <> 1) Then
                             sh_Prop_node = New TreeNode_Property(showprop.ItemProperty)
                             sh_Grp_node.Nodes.Insert(i, sh_Prop_node)
                             ' The selection moves only when a node was actually inserted.

@@ -20,7 +20,7 @@ Public Class Items_Ctrl
         Public SelectedItems_Count As Double
     End Class
     Public Event ourOnCurrentChangeEvent(ByVal caller As Object, ByVal current As Item(), ByVal OnlyChangedName As Boolean)
-    Public Event ourOnStatisticChanged(ByVal callse As Object, ByVal Stat As Statistic)
+    Public Event ourOnStatisticChanged(ByVal caller As Object, ByVal Stat As Statistic)
     Private m_IsEditMode As Boolean
     ''' <summary>Edit Mode</summary>
     ''' <value>Edit Mode</value>
@@ -182,13 +182,13 @@ Public Class Items_Ctrl
             For Each pr As ShowProperty In ourCollector.ShowProperties
                 ' Plain text is left-aligned, coordinates are centred and all other types are
                 ' right-aligned.
-                Dim x As HorizontalAlignment = HorizontalAlignment.Right
+                Dim alignment As HorizontalAlignment = HorizontalAlignment.Right
                 If pr.ItemProperty.Type = ItemPropertyTypes.TextBoxWithCoordinate Then
-                    x = HorizontalAlignment.Center
+                    alignment = HorizontalAlignment.Center
                 ElseIf pr.ItemProperty.Type = ItemPropertyTypes.TextBox Then
-                    x = HorizontalAlignment.Left
+                    alignment = HorizontalAlignment.Left
                 End If
-                Me.ListView_Items.Columns.Add(pr.ItemProperty.ToString, pr.Width, x)
+                Me.ListView_Items.Columns.Add(pr.ItemProperty.ToString, pr.Width, alignment)
             Next
         End If
 
@@ -251,7 +251,7 @@ Public Class Items_Ctrl
                 'Show Properties
                 If Not Me.myItem Is Nothing AndAlso Me.myItem.Assocations.Count > 0 Then
                     For Each sPro As VelvatorCollectorEngine.ShowProperty In c.ShowProperties
-                        Dim myWasFind As Boolean = False
+                        Dim myWasFound As Boolean = False
                         If Not sPro Is Nothing Then
                             ' Only the first association whose value belongs to this property,
                             ' compared by reference, is shown.
@@ -264,13 +264,13 @@ Public Class Items_Ctrl
                                         Me.SubItems.Add(iA.ItemValue.ToString)
                                         NoOfCol -= 1
                                     End If
-                                    myWasFind = True
+                                    myWasFound = True
                                     Exit For
                                 End If
                             Next
                         End If
 
-                        If myWasFind = False Then
+                        If myWasFound = False Then
                             If NoOfCol > 0 Then
                                 Me.SubItems.Add("")
                                 NoOfCol -= 1
@@ -356,8 +356,7 @@ Public Class Items_Ctrl
         Dim li As ListView_Item
         ' Any index at or past the end of m_Items is the placeholder row for a new item.
         If m_Items Is Nothing = False AndAlso e.ItemIndex < m_Items.Count Then
-            Dim i As Item = m_Items(e.ItemIndex)
-            li = New ListView_Item(i)
+            li = New ListView_Item(m_Items(e.ItemIndex))
         Else
             'New
             li = New ListView_Item(Nothing)
@@ -369,15 +368,14 @@ Public Class Items_Ctrl
     End Sub
     Private Sub ListView_Items_ItemSelectionChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.ListViewItemSelectionChangedEventArgs) Handles ListView_Items.ItemSelectionChanged
         ' VB array bounds are inclusive, so this has one slot more than the selection count. It is
-        ' trimmed to the real items found. When none is found, listeners receive a one-element
-        ' array holding Nothing.
+        ' trimmed to the real items found. When none is found, it is not trimmed and listeners
+        ' receive an array holding only Nothing.
         Dim myCurrent() As VelvatorCollectorEngine.Item = New VelvatorCollectorEngine.Item(Me.ListView_Items.SelectedIndices.Count) {}
-        Dim myHowManySelected As Object = 0
+        Dim myHowManySelected As Integer = 0
         If Me.m_Items Is Nothing = False Then
             For Each i As Integer In Me.ListView_Items.SelectedIndices
                 If i < Me.m_Items.Count Then
-                    Dim item As VelvatorCollectorEngine.Item = Me.m_Items(i)
-                    myCurrent(CInt(myHowManySelected)) = item
+                    myCurrent(myHowManySelected) = Me.m_Items(i)
                     myHowManySelected += 1
                 End If
             Next
@@ -477,7 +475,7 @@ Public Class Items_Ctrl
     Private Function myGetCurrent() As Item
         If m_Items Is Nothing OrElse Me.ListView_Items.SelectedIndices.Count <> 1 Then Return Nothing
         If Me.ListView_Items.SelectedIndices(0) >= Me.m_Items.Count Then Return Nothing
-        Return Me.m_Items(CInt(Me.ListView_Items.SelectedIndices(0)))
+        Return Me.m_Items(Me.ListView_Items.SelectedIndices(0))
     End Function
     ''' <summary>
     ''' Returns Nothing when no row is selected. The placeholder row is left out, so the list can be
@@ -506,18 +504,18 @@ Public Class Items_Ctrl
                 e.CancelEdit = True
             Else
                 Dim wasAdd As Boolean = False
-                Dim x As Item
+                Dim editedItem As Item
                 If m_Items Is Nothing OrElse e.Item >= Me.m_Items.Count Then
                     ' AddNew raises ItemAdded, and MyOnListChanged appends the new item to
                     ' ourItems, which lets IndexOf below find it.
-                    x = ourCollector.Items.AddNew
+                    editedItem = ourCollector.Items.AddNew
                     wasAdd = True
                 Else
-                    x = Me.m_Items(e.Item)
+                    editedItem = Me.m_Items(e.Item)
                 End If
                 Try
-                    x.Name = e.Label
-                    Dim i As Integer = Me.m_Items.IndexOf(x)
+                    editedItem.Name = e.Label
+                    Dim i As Integer = Me.m_Items.IndexOf(editedItem)
                     If i >= 0 Then
                         ListView_Items.SelectedIndices.Clear()
                         ListView_Items.SelectedIndices.Add(i)
@@ -527,8 +525,8 @@ Public Class Items_Ctrl
                     ' A newly created item that could not be named is removed from both the shown
                     ' list and the collector before the error is rethrown.
                     If wasAdd Then
-                        Me.ourItems.Remove(x)
-                        ourCollector.Items.Remove(x)
+                        Me.ourItems.Remove(editedItem)
+                        ourCollector.Items.Remove(editedItem)
                     End If
                     Throw
                 Finally
@@ -687,15 +685,15 @@ Public Class Items_Ctrl
                     End If
                     SortCol = e.Column
                 Else
-                    Dim x As VelvatorCollectorEngine.ItemProperty = Me.ourCollector.ShowProperties(e.Column - A).ItemProperty
-                    If Me.SortProp Is x Then
+                    Dim prop As VelvatorCollectorEngine.ItemProperty = Me.ourCollector.ShowProperties(e.Column - A).ItemProperty
+                    If Me.SortProp Is prop Then
                         If ListView_Items.Sorting = SortOrder.Ascending Then
                             ListView_Items.Sorting = SortOrder.Descending
                         Else
                             ListView_Items.Sorting = SortOrder.Ascending
                         End If
                     Else
-                        Me.SortProp = x
+                        Me.SortProp = prop
                         ListView_Items.Sorting = SortOrder.Ascending
                     End If
                 End If
@@ -1005,8 +1003,7 @@ Public Class Items_Ctrl
             Me.SetRowColor_MenuItem.DropDownItems.Clear()
             If Not Me.ourCollector Is Nothing And myEditMode Then
 
-                Dim myProp As VelvatorCollectorEngine.ItemProperty = Nothing
-                myProp = Me.ourCollector.RowColor_FindProperty
+                Dim myProp As VelvatorCollectorEngine.ItemProperty = Me.ourCollector.RowColor_FindProperty
                 ' Without a row colour property, the menu only offers to switch row colours on.
                 If myProp Is Nothing Then
                     '<no Row color>
@@ -1020,13 +1017,13 @@ Public Class Items_Ctrl
                     '<Find current>
                     Dim c As Item = Me.myGetCurrent()
                     If Not c Is Nothing Then
-                        Dim FindCurrent As VelvatorCollectorEngine.ItemValue = c.FindRowColor
+                        Dim currentColor As VelvatorCollectorEngine.ItemValue = c.FindRowColor
 
                         '<no current value is Empty>
                         For Each v As VelvatorCollectorEngine.ItemValue In myProp.Values
                             Dim a As New ToolStripMenuItem(v.ToString)
                             a.Tag = v
-                            If v Is FindCurrent Then a.Checked = True
+                            If v Is currentColor Then a.Checked = True
                             a.BackColor = v.ValueColor
 
                             AddHandler a.Click, AddressOf SetRowColor_ColorWasSelected
