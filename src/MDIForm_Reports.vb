@@ -337,11 +337,11 @@ Public Class MDIForm_Reports
 
     Private Sub ReportHF_ToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReportHF_ToolStripButton.Click
         ' One call toggles the header and footer together as a pair.
-        Me.ReportCtrl.AddRemoveHeaderFrooter(ReportSection.SectionTypes.Header, ReportSection.SectionTypes.Footer)
+        Me.ReportCtrl.AddRemoveHeaderFooter(ReportSection.SectionTypes.Header, ReportSection.SectionTypes.Footer)
     End Sub
 
     Private Sub PageHF_ToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PageHF_ToolStripButton.Click
-        Me.ReportCtrl.AddRemoveHeaderFrooter(ReportSection.SectionTypes.PageHead, ReportSection.SectionTypes.PageFoot)
+        Me.ReportCtrl.AddRemoveHeaderFooter(ReportSection.SectionTypes.PageHead, ReportSection.SectionTypes.PageFoot)
     End Sub
 
     Private Sub Sections_ToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Sections_ToolStripButton.Click

@@ -48,8 +48,7 @@ Public Class ReportBindingsDlg
                         If attrs IsNot Nothing Then
                             For Each attr In attrs
                                 If TypeOf attr Is VelvatorCollectorEngine.PROPNameAttribute Then
-                                    Dim propattr = CType(attr, VelvatorCollectorEngine.PROPNameAttribute)
-                                    displayname = propattr.DisplayName
+                                    displayname = CType(attr, VelvatorCollectorEngine.PROPNameAttribute).DisplayName
                                 End If
                             Next
                         End If
@@ -92,7 +91,7 @@ Public Class ReportBindingsDlg
         End Property
     End Class
 
-    Private Sub ReportItemListBindingSource_AddingNew(ByVal sender As Object, ByVal e As System.ComponentModel.AddingNewEventArgs) Handles ReportBindingListBindingSource.AddingNew
+    Private Sub ReportBindingListBindingSource_AddingNew(ByVal sender As Object, ByVal e As System.ComponentModel.AddingNewEventArgs) Handles ReportBindingListBindingSource.AddingNew
         Dim newBinding As New VelvatorCollectorEngine.ReportBinding
         newBinding.Report = Me.OurReport
         e.NewObject = newBinding

@@ -82,7 +82,7 @@ Public Class ReportCtrl
         Invalidate()
     End Sub
 
-    'ItemPart or SectionPart
+    'ItemPart, SectionPart or the ReportPart itself
     Public Property OurCurrItem() As IReportSelectableItem
         Get
             Return m_CurrItem
@@ -128,7 +128,7 @@ Public Class ReportCtrl
         Dim typ As ReportItem.ItemTypes
         Dim specialType As ReportItem.SpecialItemTypes
         ok = False
-        specialType = 0
+        specialType = ReportItem.SpecialItemTypes.None
         Dim name As String = ""
         Dim prop As ItemProperty = Nothing
         Dim sp As ReportCtrl_SectionPart
@@ -170,7 +170,7 @@ Public Class ReportCtrl
             ' The label sits 4 units left of the drop point, rounded to 3 decimals and then
             ' snapped. For example, a drop at 6.1234 becomes 6.123, and the label starts at 2.123
             ' before snapping.
-            label.X = MoveToGrid(Math.Round(m_ReportPart.ConvertDisplayToCm(p.X - sp.ClientRect.X), 3) + (-4), True)
+            label.X = MoveToGrid(Math.Round(m_ReportPart.ConvertDisplayToCm(p.X - sp.ClientRect.X), 3) - 4, True)
             label.Y = MoveToGrid(Math.Round(m_ReportPart.ConvertDisplayToCm(p.Y - sp.ClientRect.Y), 3), False)
             GetShapeColors(label)
             sp.Section.Items.Add(label)
@@ -188,9 +188,9 @@ Public Class ReportCtrl
             ' delta, and deleting the item also removes the label from its own section.
             item.ChildItem = label
 
-            Dim spt As ReportCtrl_ItemPart = sp.ItemParts_Find(item)
-            If Not spt Is Nothing Then
-                OurCurrItem = spt
+            Dim ip As ReportCtrl_ItemPart = sp.ItemParts_Find(item)
+            If Not ip Is Nothing Then
+                OurCurrItem = ip
             End If
             ' This clears any active tool and removes the floating tool image.
             OurStartMouseMode(ReportCtrl.MouseModes.None, Nothing)
@@ -255,7 +255,7 @@ Public Class ReportCtrl
     Private m_MouseMode As MouseModes
 
     Private m_MouseMove_ItemPart As ReportCtrl_ItemPart = Nothing
-    Private m_MouseMove_ItemNo As Integer = 0
+    Private m_MouseMove_PointNo As Integer = 0
     Private m_MouseMove_Position As Point
     Private m_MouseMove_OrgX As Double
     Private m_MouseMove_OrgY As Double
@@ -326,10 +326,10 @@ Public Class ReportCtrl
                 m_MouseMode = MouseModes.None
                 ' Handle index 0 moves the item, 1 sizes the width, and any other index sizes the
                 ' height.
-                If FindSelectablePoint(p, m_MouseMove_ItemPart, m_MouseMove_ItemNo) Then
-                    If m_MouseMove_ItemNo = 0 Then
+                If FindSelectablePoint(p, m_MouseMove_ItemPart, m_MouseMove_PointNo) Then
+                    If m_MouseMove_PointNo = 0 Then
                         m_MouseMode = MouseModes.Item_Move
-                    ElseIf m_MouseMove_ItemNo = 1 Then
+                    ElseIf m_MouseMove_PointNo = 1 Then
                         m_MouseMode = MouseModes.Item_SizeWidth
                     Else
                         m_MouseMode = MouseModes.Item_SizeHeight
@@ -386,7 +386,7 @@ Public Class ReportCtrl
                     ' The new item is not put into the section yet. It is added only once the drag
                     ' passes MOUSE_CREATE_ITEM_MIN_DELTA, and a plain click drops it on MouseUp.
                     m_MouseCreate_Item = i
-                    m_MouseCreate_WaitForMove = (True)
+                    m_MouseCreate_WaitForMove = True
                     m_MouseCreate_StartX = p.X
                     m_MouseCreate_StartY = p.Y
                     m_MouseCreate_Section = sp
@@ -495,11 +495,11 @@ Public Class ReportCtrl
             ' With no operation running, the cursor shape shows which handle of the current item
             ' lies under the pointer.
             Dim mouseMove_ItemPart As ReportCtrl_ItemPart = Nothing
-            Dim mouseMove_ItemNo As Integer = 0
-            If FindSelectablePoint(p, mouseMove_ItemPart, mouseMove_ItemNo) Then
-                If mouseMove_ItemNo = 0 Then
+            Dim mouseMove_PointNo As Integer = 0
+            If FindSelectablePoint(p, mouseMove_ItemPart, mouseMove_PointNo) Then
+                If mouseMove_PointNo = 0 Then
                     Me.Cursor = Cursors.SizeAll
-                ElseIf mouseMove_ItemNo = 1 Then
+                ElseIf mouseMove_PointNo = 1 Then
                     Me.Cursor = Cursors.SizeWE
                 Else
                     Me.Cursor = Cursors.SizeNS
@@ -536,7 +536,7 @@ Public Class ReportCtrl
             End If
             ' These are reset on every release, so a press that never dragged leaves nothing
             ' pending.
-            m_MouseCreate_WaitForMove = (False)
+            m_MouseCreate_WaitForMove = False
             m_MouseCreate_Item = Nothing
         End If
     End Sub
@@ -754,8 +754,7 @@ Public Class ReportCtrl
     ''' </summary>
     Friend Sub TestujCzyMyszkaWOknie()
         If Not m_Kursor Is Nothing Then
-            Dim pm As Point = Cursor.Position
-            pm = Me.PointToClient(pm)
+            Dim pm As Point = Me.PointToClient(Cursor.Position)
             If Me.ClientRectangle.Contains(pm) Then
                 If Not m_Kursor.Visible Then
                     m_Kursor.Show()
@@ -885,8 +884,8 @@ Public Class ReportCtrl
         End If
     End Sub
 
-    Private Sub DrawSection(ByVal t As VelvatorCollectorEngine.ReportSection, ByRef y As Integer, ByVal r As Rectangle)
-        Dim s As ReportCtrl_SectionPart = m_ReportPart(t)
+    Private Sub DrawSection(ByVal section As VelvatorCollectorEngine.ReportSection, ByRef y As Integer, ByVal r As Rectangle)
+        Dim s As ReportCtrl_SectionPart = m_ReportPart(section)
         If Not s Is Nothing Then
             s.DrawSection(y, r, True)
         End If
@@ -894,13 +893,13 @@ Public Class ReportCtrl
 
 #End Region
 
-#Region "Header & Fooger"
+#Region "Header & Footer"
     ''' <summary>
     ''' This toggles a header and footer pair. If neither exists, both are added. Otherwise
     ''' whichever exist are removed, with confirmation only when one holds items. It returns False
     ''' with no report or when the user declines.
     ''' </summary>
-    Public Function AddRemoveHeaderFrooter(ByVal Header As VelvatorCollectorEngine.ReportSection.SectionTypes, ByVal Footer As VelvatorCollectorEngine.ReportSection.SectionTypes) As Boolean
+    Public Function AddRemoveHeaderFooter(ByVal Header As VelvatorCollectorEngine.ReportSection.SectionTypes, ByVal Footer As VelvatorCollectorEngine.ReportSection.SectionTypes) As Boolean
         If OurReport Is Nothing Then
             Return False
         End If
@@ -997,14 +996,14 @@ Public Class ReportCtrl
         End If
     End Sub
 
-    Private m_TextBold, m_TextItalic, m_TextUndeline, m_TextStrikeout As Boolean
+    Private m_TextBold, m_TextItalic, m_TextUnderline, m_TextStrikeout As Boolean
     Private m_TextFontName As String
     Private m_TextFontSize As Double
-    Public Sub SetTextFont(ByVal bold As Boolean, ByVal italic As Boolean, ByVal underline As Boolean, ByVal strickout As Boolean, ByVal fontname As String, ByVal fontsize As Double)
+    Public Sub SetTextFont(ByVal bold As Boolean, ByVal italic As Boolean, ByVal underline As Boolean, ByVal strikeout As Boolean, ByVal fontname As String, ByVal fontsize As Double)
         m_TextBold = bold
         m_TextItalic = italic
-        m_TextUndeline = underline
-        m_TextStrikeout = strickout
+        m_TextUnderline = underline
+        m_TextStrikeout = strikeout
         m_TextFontName = fontname
         m_TextFontSize = fontsize
 
@@ -1014,7 +1013,7 @@ Public Class ReportCtrl
             If Not item Is Nothing Then
                 item.TextBold = m_TextBold
                 item.TextItalic = m_TextItalic
-                item.TextUnderline = m_TextUndeline
+                item.TextUnderline = m_TextUnderline
                 item.TextStrikeout = m_TextStrikeout
                 item.TextFontName = m_TextFontName
                 item.TextFontSize = m_TextFontSize
@@ -1038,7 +1037,7 @@ Public Class ReportCtrl
 
         s.TextBold = m_TextBold
         s.TextItalic = m_TextItalic
-        s.TextUnderline = m_TextUndeline
+        s.TextUnderline = m_TextUnderline
         s.TextStrikeout = m_TextStrikeout
         s.TextFontName = m_TextFontName
         s.TextFontSize = m_TextFontSize

@@ -145,8 +145,8 @@ Friend Class ReportCtrl_ReportPart
 
 
     Public Function ItemParts_Find(ByVal itm As VelvatorCollectorEngine.ReportItem) As ReportCtrl_ItemPart
-        For Each ip As ReportCtrl_SectionPart In SectionParts
-            Dim itmPart As ReportCtrl_ItemPart = ip.ItemParts_Find(itm)
+        For Each sp As ReportCtrl_SectionPart In SectionParts
+            Dim itmPart As ReportCtrl_ItemPart = sp.ItemParts_Find(itm)
             If itmPart IsNot Nothing Then
                 Return itmPart
             End If
@@ -176,19 +176,19 @@ Friend Class ReportCtrl_ReportPart
             m_ReportCtrl.OurRefreshToolbar_Raise()
         End If
     End Sub
-    Private Sub Sections_CreateSectionPart(ByVal ip As VelvatorCollectorEngine.ReportSection)
-        Dim itmPart As New ReportCtrl_SectionPart(Me, ip)
-        Me.SectionParts.Add(itmPart)
+    Private Sub Sections_CreateSectionPart(ByVal s As VelvatorCollectorEngine.ReportSection)
+        Dim sp As New ReportCtrl_SectionPart(Me, s)
+        Me.SectionParts.Add(sp)
         If Me.ReportCtrl IsNot Nothing Then
             Me.ReportCtrl.Invalidate()
         End If
     End Sub
-    Private Sub Sections_DeleteSectionPart(ByVal itm As ReportCtrl_SectionPart)
+    Private Sub Sections_DeleteSectionPart(ByVal sp As ReportCtrl_SectionPart)
         If Me.ReportCtrl IsNot Nothing Then
             Me.ReportCtrl.Invalidate()
         End If
-        Me.SectionParts.Remove(itm)
-        itm.Dispose()
+        Me.SectionParts.Remove(sp)
+        sp.Dispose()
     End Sub
 
     Public Sub New(ByVal r As VelvatorCollectorEngine.Report, ByVal ctrl As ReportCtrl)
@@ -304,10 +304,10 @@ Friend Class ReportCtrl_ReportPart
         Try
             Dim rep As New ReportCtrl_ReportPart(r, Nothing)
             rep.m_PrintItems = items
-            Dim ppd As New Windows.Forms.PrintDialog
-            ppd.Document = rep.PrintDocument
-            If ppd.ShowDialog(parent) = Windows.Forms.DialogResult.OK Then rep.PrintDocument.Print()
-            ppd.Dispose()
+            Dim pd As New Windows.Forms.PrintDialog
+            pd.Document = rep.PrintDocument
+            If pd.ShowDialog(parent) = Windows.Forms.DialogResult.OK Then rep.PrintDocument.Print()
+            pd.Dispose()
             rep.Dispose()
         Catch ex As Exception
             Windows.Forms.MessageBox.Show(parent, ex.Message)
@@ -502,7 +502,7 @@ Friend Class ReportCtrl_ReportPart
                     Next
                 Else
                     ' No items are left. The footers run with the last item current, and
-                    ' FirstSectionNo 0 means no headers follow.
+                    ' FirstSectionNo 0 closes every group.
                     Me.m_PrintCurrItemNo -= 1
                     Me.m_PrintMode = PrintModes.GroupFooter
                     Me.m_PrintCurrSectionNo = Me.Report.Sections.Count - 1
@@ -566,7 +566,7 @@ Friend Class ReportCtrl_ReportPart
                         Dim ret As Integer
                         ' Returns even on a tie, so later group fields never break ties after a
                         ' PartNumber field.
-                        ret = String.Compare(x.Name, y.Name, True)  'test only...
+                        ret = String.Compare(x.Name, y.Name, True)
                         If gf.Descending Then
                             Return -ret
                         Else
