@@ -59,8 +59,7 @@ Public Class Form_ItemProperties
         LockSetting = True
         Try
             If TypeOf current Is ItemProperty Then
-                Dim Property1 As ItemProperty = current
-                CtrlItemValues.myItemProperty = Property1
+                CtrlItemValues.myItemProperty = current
             Else
                 CtrlItemValues.myItemProperty = Nothing
             End If

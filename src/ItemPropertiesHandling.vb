@@ -98,8 +98,7 @@ Friend Class ItemProperty_Description
                 End If
             End If
             sFormat = sFormat & "}"
-            Dim ip As String = String.Format(sFormat, Me.m_ItemProperty.Group.Properties.IndexOf(Me.m_ItemProperty))
-            Return ip + ": " + MyBase.DisplayName
+            Return String.Format(sFormat, Me.m_ItemProperty.Group.Properties.IndexOf(Me.m_ItemProperty)) + ": " + MyBase.DisplayName
         End Get
     End Property
 
@@ -184,7 +183,7 @@ Friend Class ItemProperty_TypeConverter
         Dim p As ItemProperty = GetProp(context)
         If p IsNot Nothing Then
             Dim l As New List(Of ItemValue)
-            addv(l, p.ValuesMain)
+            AddValues(l, p.ValuesMain)
             Return New TypeConverter.StandardValuesCollection(l)
         End If
         Return Nothing
@@ -193,10 +192,10 @@ Friend Class ItemProperty_TypeConverter
     ''' Flattens depth-first with each parent before its children: A with children A1, A2, then B
     ''' gives A, A1, A2, B.
     ''' </summary>
-    Private Sub addv(ByVal l As List(Of ItemValue), ByVal v As ItemValue_List)
+    Private Sub AddValues(ByVal l As List(Of ItemValue), ByVal v As ItemValue_List)
         For Each v2 As ItemValue In v
             l.Add(v2)
-            If v2.Children.Count > 0 Then addv(l, v2.Children)
+            If v2.Children.Count > 0 Then AddValues(l, v2.Children)
         Next
     End Sub
     ''' <summary>

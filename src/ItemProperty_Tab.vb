@@ -36,9 +36,7 @@ Public Class ItemProperty_Tab
                 Next
             Next
 
-            Dim _propertyCollection As New PropertyDescriptorCollection(_collection.ToArray())
-
-            Return _propertyCollection
+            Return New PropertyDescriptorCollection(_collection.ToArray())
         End If
 
         ' Any component that is not an Item gets Nothing here, not an empty collection.

@@ -45,8 +45,7 @@ Public Class MDIForm_Reports
             Else
                 ReportListBindingSource.DataSource = Nothing
             End If
-            ' Runs for both a new collector and Nothing, so read-only state is re-evaluated on
-            ' every assignment.
+            ' Runs for both a new collector and Nothing; this window's handler does nothing.
             Call OnIsReadOnlyChanged(Me)
         End Set
     End Property
@@ -75,11 +74,11 @@ Public Class MDIForm_Reports
             ' Offers 0.25 to 4.0 in 0.25 steps, 16 entries. 0.25 is exact in binary, so the sum
             ' does not drift and 4 is included: 4.25 ends the loop. ToString and the parse in
             ' SetTextFont both use the current culture.
-            Dim SXX As Single = 0.25
+            Dim fontSize As Single = 0.25
             Do
-                .Add(SXX.ToString)
-                SXX += 0.25!
-            Loop Until SXX > 4
+                .Add(fontSize.ToString)
+                fontSize += 0.25!
+            Loop Until fontSize > 4
         End With
         ' 0.6 is not in the list. The size box is editable, so the text is taken as typed, and it
         ' matches the fallback in SetTextFont.
@@ -87,7 +86,7 @@ Public Class MDIForm_Reports
 
         ' Handlers are called directly with Nothing arguments. This selects the current report and
         ' pushes every toolbar default into ReportCtrl once at start-up.
-        Call Reports_ComboBox_SelectedIndexChanged(Nothing, Nothing)
+        Call Reports_ComboBox_SelectedValueChanged(Nothing, Nothing)
         Call SetPenColor()
         Call SetFillColors()
         Call SetTextColors()
@@ -164,14 +163,13 @@ Public Class MDIForm_Reports
     ''' <summary>
     ''' Also called from Load with Nothing arguments, so sender and e must stay unused.
     ''' </summary>
-    Private Sub Reports_ComboBox_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Reports_ComboBox.SelectedValueChanged
+    Private Sub Reports_ComboBox_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Reports_ComboBox.SelectedValueChanged
         Try
             Dim R As Report = Me.Reports_ComboBox.SelectedItem
             Me.ReportCtrl.OurReport = R
 
-            Dim NewVis As Boolean = R IsNot Nothing
             ' The whole designer pane is hidden while no report is selected.
-            Me.SplitContainer1.Visible = NewVis
+            Me.SplitContainer1.Visible = R IsNot Nothing
 
         Catch ex As Exception
             MessageBox.Show(Me, ex.Message)
@@ -316,7 +314,7 @@ Public Class MDIForm_Reports
         Call Zoom_Changed()
     End Sub
 
-    Private Sub Zoom_ToolStripComboBox_TextUpdate(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Zoom_ToolStripComboBox.Validated
+    Private Sub Zoom_ToolStripComboBox_Validated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Zoom_ToolStripComboBox.Validated
         Call Zoom_Changed()
     End Sub
 
@@ -504,7 +502,7 @@ Public Class MDIForm_Reports
         Call SetTextColors()
     End Sub
 
-    Private Sub TextColor2_ToolStripColorPicker2_SelectedColorChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextColor2_ToolStripColorPicker.SelectedColorChanged, TextColor2_ToolStripColorPicker.ButtonPortionClicked
+    Private Sub TextColor2_ToolStripColorPicker_SelectedColorChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextColor2_ToolStripColorPicker.SelectedColorChanged, TextColor2_ToolStripColorPicker.ButtonPortionClicked
         Call SetTextColors()
     End Sub
 
@@ -557,7 +555,7 @@ Public Class MDIForm_Reports
         Call SetTextFont()
     End Sub
 
-    Private Sub Text_FontName_ToolStripComboBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Text_FontName_ToolStripComboBox.SelectedIndexChanged
+    Private Sub Text_FontName_ToolStripComboBox_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Text_FontName_ToolStripComboBox.SelectedIndexChanged
         Call SetTextFont()
     End Sub
 

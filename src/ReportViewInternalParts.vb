@@ -364,7 +364,7 @@ Friend Class ReportCtrl_ItemPart
                                         ' is disposed.
                                         Using img As Image = first
                                             Dim imgRect As New Rectangle
-                                            Dim imgRatio As Double = CDbl(img.Width) / CDbl(img.Height)
+                                            Dim imgRatio As Double = img.Width / img.Height
                                             'Zoom bild
                                             imgRect.X = r.X
                                             imgRect.Y = r.Y
@@ -528,22 +528,22 @@ Friend Class ReportCtrl_SectionPart
         End Select
     End Sub
 
-    Private Sub Items_CreateItemPart(ByVal ip As ReportItem)
-        Dim p As New ReportCtrl_ItemPart(Me, ip)
+    Private Sub Items_CreateItemPart(ByVal itm As ReportItem)
+        Dim p As New ReportCtrl_ItemPart(Me, itm)
         Me.ItemParts.Add(p)
         If Not Me.ReportPart.ReportCtrl Is Nothing Then
             Me.ReportPart.ReportCtrl.Invalidate(p.ClientRect)
         End If
     End Sub
 
-    Private Sub Items_DeleteItemPart(ByVal itm As ReportCtrl_ItemPart)
+    Private Sub Items_DeleteItemPart(ByVal part As ReportCtrl_ItemPart)
         If Not Me.ReportPart.ReportCtrl Is Nothing Then
             ' The area is invalidated before Dispose, because Dispose clears the section and
             ' item references that ClientRect needs.
-            Me.ReportPart.ReportCtrl.Invalidate(itm.ClientRect)
+            Me.ReportPart.ReportCtrl.Invalidate(part.ClientRect)
         End If
-        Me.ItemParts.Remove(itm)
-        itm.Dispose()
+        Me.ItemParts.Remove(part)
+        part.Dispose()
     End Sub
 
     Public Sub New(ByVal ReportPart As ReportCtrl_ReportPart, ByVal section As ReportSection)
@@ -591,7 +591,7 @@ Friend Class ReportCtrl_SectionPart
 
 #End Region
 
-#Region "Hanlde events"
+#Region " Handle events "
 
     Public Sub Section_PropertyChangedEvent(ByVal sender As Object, ByVal e As System.ComponentModel.PropertyChangedEventArgs)
         Select Case e.PropertyName
@@ -722,7 +722,7 @@ Friend Class ReportCtrl_SectionPart
                     For Each b As ReportBinding In Me.ReportPart.Report.Bindings
                         ' Only bindings whose DisableEvents is still set get PrevValue back.
                         ' If the loop above stopped early, the bindings it never reached keep
-                        ' their value and are not given a stale PrevValue.
+                        ' their value, unless they share a report item with one it reached.
                         If b.ReportItem.DisableEvents Then
                             GetType(ReportItem).GetProperty(b.ReportItemPropertyName).SetValue(b.ReportItem, b.PrevValue, Nothing)
                         End If
