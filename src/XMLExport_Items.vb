@@ -205,9 +205,8 @@ Public Class XMLExport_Items
     ''' </summary>
     Private Sub ComboBox_Format_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox_Format.SelectedIndexChanged
         Try
-            Dim Ext As String = WezExt()
             ' An empty box is left empty instead of becoming only an extension.
-            If TextBox_Filename.Text.Length > 0 Then TextBox_Filename.Text = IO.Path.ChangeExtension(TextBox_Filename.Text, Ext)
+            If TextBox_Filename.Text.Length > 0 Then TextBox_Filename.Text = IO.Path.ChangeExtension(TextBox_Filename.Text, WezExt())
         Catch ex As Exception
             MessageBox.Show(Me, ex.Message)
         End Try
@@ -237,19 +236,19 @@ Public Class XMLExport_Items
         Try
             ' The array is sized to the checked count. With nothing checked, this gives a
             ' zero-length array and the export still runs.
-            Dim myItems(CheckedListBox_Items.CheckedItems.Count - 1) As VelvatorCollectorEngine.Item
+            Dim checkedItems(CheckedListBox_Items.CheckedItems.Count - 1) As VelvatorCollectorEngine.Item
             ' The list is filled only from myItems, so each checked entry copies into an Item
             ' slot.
-            CheckedListBox_Items.CheckedItems.CopyTo(myItems, 0)
+            CheckedListBox_Items.CheckedItems.CopyTo(checkedItems, 0)
             ' These cases must keep the order of the ComboBox_Format items and of WezExt. CSV is
             ' written without the pictures flag.
             Select Case ComboBox_Format.SelectedIndex
                 Case 0
-                    myCollector.SaveXML_Items(TextBox_Filename.Text, myItems, Pictures_CheckBox.Checked)
+                    myCollector.SaveXML_Items(TextBox_Filename.Text, checkedItems, Pictures_CheckBox.Checked)
                 Case 1
-                    myCollector.SaveExcel_Items(TextBox_Filename.Text, myItems, Pictures_CheckBox.Checked)
+                    myCollector.SaveExcel_Items(TextBox_Filename.Text, checkedItems, Pictures_CheckBox.Checked)
                 Case 2
-                    myCollector.SaveCSV_Items(TextBox_Filename.Text, myItems)
+                    myCollector.SaveCSV_Items(TextBox_Filename.Text, checkedItems)
                 Case Else
                     Throw New ApplicationException("Internal error: Unknown format: " & ComboBox_Format.SelectedIndex)
             End Select

@@ -88,9 +88,9 @@ Public Class XMLExport_Properties
             ' Checking or unchecking a group applies the same state to every child and its
             ' property. Children of group nodes are always property nodes.
             If Not TreeItem.myGroup Is Nothing Then
-                For Each Item As TreeItem In TreeItem.Nodes
-                    Item.Checked = TreeItem.Checked
-                    Item.myProp.XMLPropExport_Exported = TreeItem.Checked
+                For Each PropNode As TreeItem In TreeItem.Nodes
+                    PropNode.Checked = TreeItem.Checked
+                    PropNode.myProp.XMLPropExport_Exported = TreeItem.Checked
                 Next
             ElseIf Not TreeItem.myProp Is Nothing Then
                 TreeItem.myProp.XMLPropExport_Exported = TreeItem.Checked

@@ -6,7 +6,7 @@ Partial Public Class XMLImport_DataDS
         Dim sName As String = x.GetAttribute("Name")
         ' Quotes are doubled to escape them in the Select filter. Names already listed are
         ' skipped, because the ItemName unique constraint would throw on a duplicate.
-        If sName IsNot Nothing AndAlso CType(myItemsFromXML.Select("ItemName='" & sName.Replace("'", "''") & "'"), myItemsFromXMLRow()).Length = 0 Then
+        If sName IsNot Nothing AndAlso myItemsFromXML.Select("ItemName='" & sName.Replace("'", "''") & "'").Length = 0 Then
             Dim row As myItemsFromXMLRow = myItemsFromXML.NewmyItemsFromXMLRow()
             sName = x.GetAttribute("Name")
             If sName IsNot Nothing Then
@@ -24,7 +24,7 @@ Partial Public Class XMLImport_DataDS
     Public Sub myAddProperty(ByVal x As XmlReader, ByVal AppendToColumn As DataGridViewComboBoxColumn)
         Dim sName As String = x.GetAttribute("Name")
         Dim row As MyPropertiesFromXMLRow
-        If sName IsNot Nothing AndAlso CType(MyPropertiesFromXML.Select("PropName='" & sName.Replace("'", "''") & "'"), MyPropertiesFromXMLRow()).Length = 0 Then
+        If sName IsNot Nothing AndAlso MyPropertiesFromXML.Select("PropName='" & sName.Replace("'", "''") & "'").Length = 0 Then
             row = MyPropertiesFromXML.NewMyPropertiesFromXMLRow()
             If sName IsNot Nothing Then
                 row.PropName = sName

@@ -4,19 +4,19 @@ Public Class XMLImport_Items
                                          ByVal col As VelvatorCollectorEngine.Collector) As Boolean
 
         Try
-            Using strm As New OpenFileDialog
-                strm.Filter = My.Resources.XMLImport_doOpen_Filtr
-                strm.CheckFileExists = True
-                strm.Title = My.Resources.XMLImport_doOpen_Title
-                strm.DereferenceLinks = True
-                strm.InitialDirectory = System.Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
+            Using myOFD As New OpenFileDialog
+                myOFD.Filter = My.Resources.XMLImport_doOpen_Filtr
+                myOFD.CheckFileExists = True
+                myOFD.Title = My.Resources.XMLImport_doOpen_Title
+                myOFD.DereferenceLinks = True
+                myOFD.InitialDirectory = System.Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
 
-                If strm.ShowDialog(parent) <> DialogResult.OK Then Return False
+                If myOFD.ShowDialog(parent) <> DialogResult.OK Then Return False
 
                 ' Both properties are set before ShowDialog, so the combo list and the file name are
                 ' ready when Load reads the file.
                 Using dlg As New XMLImport_Items With {.myCollector = col, _
-                                                       .myFileName = strm.FileName}
+                                                       .myFileName = myOFD.FileName}
                     Return dlg.ShowDialog(parent) = DialogResult.OK
                 End Using
             End Using
@@ -74,34 +74,34 @@ Public Class XMLImport_Items
                 .MyPropertiesFromXML.Clear()
                 .myItemsFromXML.Clear()
 
-                Using tmp As Xml.XmlReader = Xml.XmlReader.Create(Me.myFileName)
+                Using myReader As Xml.XmlReader = Xml.XmlReader.Create(Me.myFileName)
 
                     ' If the root element is not VelvatorCollection, this throws, the message is
                     ' shown, and the dialog opens with empty grids.
-                    tmp.ReadStartElement("VelvatorCollection")
-                    While Not tmp.EOF
+                    myReader.ReadStartElement("VelvatorCollection")
+                    While Not myReader.EOF
 
-                        If tmp.NodeType = Xml.XmlNodeType.Element AndAlso tmp.Name = "Item" Then
+                        If myReader.NodeType = Xml.XmlNodeType.Element AndAlso myReader.Name = "Item" Then
 
-                            .myAddItem(tmp)
+                            .myAddItem(myReader)
 
                             ' An empty Item has no children or end tag, so stepping inside it
                             ' would read into the next sibling.
-                            If Not tmp.IsEmptyElement Then
+                            If Not myReader.IsEmptyElement Then
 
-                                tmp.ReadStartElement() 'Read over the Item node
+                                myReader.ReadStartElement() 'Read over the Item node
 
-                                Do While (Not tmp.NodeType = Xml.XmlNodeType.EndElement)
+                                Do While (Not myReader.NodeType = Xml.XmlNodeType.EndElement)
 
-                                    If tmp.NodeType = Xml.XmlNodeType.Element AndAlso tmp.Name = "Property" Then
+                                    If myReader.NodeType = Xml.XmlNodeType.Element AndAlso myReader.Name = "Property" Then
 
-                                        .myAddProperty(tmp, Me.AppendToColumn)
+                                        .myAddProperty(myReader, Me.AppendToColumn)
 
                                     End If
 
                                     ' Skip moves past the whole current node; without it the loop
                                     ' would never advance.
-                                    tmp.Skip()
+                                    myReader.Skip()
 
                                 Loop
 
@@ -111,7 +111,7 @@ Public Class XMLImport_Items
 
                         ' Skip moves past the Item's end tag, or the whole node if it is not an
                         ' Item.
-                        tmp.Skip()
+                        myReader.Skip()
 
                     End While
 
@@ -138,17 +138,17 @@ Public Class XMLImport_Items
 
             With Me.myXmlImport_DataDS
                 ' The file is opened and read again here rather than imported from the grid rows.
-                Using tmp As Xml.XmlReader = Xml.XmlReader.Create(Me.myFileName)
-                    tmp.ReadStartElement("VelvatorCollection")
+                Using myReader As Xml.XmlReader = Xml.XmlReader.Create(Me.myFileName)
+                    myReader.ReadStartElement("VelvatorCollection")
                     ' An empty root element leaves the reader at the end of the file.
-                    Do While Not tmp.EOF AndAlso (Not tmp.NodeType = Xml.XmlNodeType.EndElement)
+                    Do While Not myReader.EOF AndAlso (Not myReader.NodeType = Xml.XmlNodeType.EndElement)
 
-                        If tmp.NodeType = Xml.XmlNodeType.Element AndAlso tmp.Name = "Item" Then
+                        If myReader.NodeType = Xml.XmlNodeType.Element AndAlso myReader.Name = "Item" Then
 
-                            .myImportItem(tmp, Me.myCollector)
+                            .myImportItem(myReader, Me.myCollector)
 
                         End If
-                        tmp.Skip()
+                        myReader.Skip()
                     Loop
 
                 End Using

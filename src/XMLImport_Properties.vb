@@ -72,37 +72,36 @@ Public Class XMLImport_Properties
 
             With Me.XmlImport_DataDS1
                 .MyPropertiesFromXML.Clear()
-                Using myradi As XmlReader = XmlReader.Create(Me.myFileName)
+                Using myReader As XmlReader = XmlReader.Create(Me.myFileName)
                     ' Throws if the root element is not VelvatorCollection; the catch below only
                     ' shows the message and leaves the list empty.
-                    myradi.ReadStartElement("VelvatorCollection")
+                    myReader.ReadStartElement("VelvatorCollection")
 
-                    While Not myradi.EOF
-                        Select Case myradi.NodeType
+                    While Not myReader.EOF
+                        Select Case myReader.NodeType
                             Case XmlNodeType.Element
-                                Select Case myradi.Name
+                                Select Case myReader.Name
                                     Case "PropertyGroup"
-                                        Dim PGrName As String = myradi.GetAttribute("Name")
-                                        If Not myradi.IsEmptyElement Then
-                                            myradi.ReadStartElement()
-                                            While myradi.NodeType <> XmlNodeType.EndElement
+                                        If Not myReader.IsEmptyElement Then
+                                            myReader.ReadStartElement()
+                                            While myReader.NodeType <> XmlNodeType.EndElement
                                                 ' Properties inside a PropertyGroup and directly
                                                 ' under the root are both listed. Keep this walk in
                                                 ' step with the one in OK_Button_Click.
-                                                If (myradi.NodeType = XmlNodeType.Element) AndAlso (myradi.Name = "Property") Then
-                                                    .myAddProperty(myradi, AppendToColumn)
+                                                If (myReader.NodeType = XmlNodeType.Element) AndAlso (myReader.Name = "Property") Then
+                                                    .myAddProperty(myReader, AppendToColumn)
                                                 End If
                                                 ' Skip moves past the whole current node, so the
                                                 ' loop always advances and ends on the group's end
                                                 ' element.
-                                                myradi.Skip()
+                                                myReader.Skip()
                                             End While
                                         End If
                                     Case "Property"
-                                        .myAddProperty(myradi, AppendToColumn)
+                                        .myAddProperty(myReader, AppendToColumn)
                                 End Select
                         End Select
-                        myradi.Skip()
+                        myReader.Skip()
 
                     End While
 
@@ -131,32 +130,32 @@ Public Class XMLImport_Properties
             With Me.XmlImport_DataDS1
                 ' The file is read again rather than taken from the dataset, so it must still
                 ' exist and be unchanged since Load.
-                Using myradi As XmlReader = XmlReader.Create(Me.myFileName)
-                    myradi.ReadStartElement("VelvatorCollection")
+                Using myReader As XmlReader = XmlReader.Create(Me.myFileName)
+                    myReader.ReadStartElement("VelvatorCollection")
 
-                    While Not myradi.EOF
-                        Select Case myradi.NodeType
+                    While Not myReader.EOF
+                        Select Case myReader.NodeType
                             Case XmlNodeType.Element
-                                Select Case myradi.Name
+                                Select Case myReader.Name
                                     Case "PropertyGroup"
-                                        If Not myradi.IsEmptyElement Then
+                                        If Not myReader.IsEmptyElement Then
                                             ' The group name is read before ReadStartElement,
                                             ' because attributes can only be read while positioned
                                             ' on the start element.
-                                            Dim PGrName As String = myradi.GetAttribute("Name")
-                                            myradi.ReadStartElement()
-                                            While myradi.NodeType <> XmlNodeType.EndElement
-                                                If (myradi.NodeType = XmlNodeType.Element) AndAlso (myradi.Name = "Property") Then
-                                                    .myImportProperty(myradi, PGrName, myCollector)
+                                            Dim PGrName As String = myReader.GetAttribute("Name")
+                                            myReader.ReadStartElement()
+                                            While myReader.NodeType <> XmlNodeType.EndElement
+                                                If (myReader.NodeType = XmlNodeType.Element) AndAlso (myReader.Name = "Property") Then
+                                                    .myImportProperty(myReader, PGrName, myCollector)
                                                 End If
-                                                myradi.Skip()
+                                                myReader.Skip()
                                             End While
                                         End If
                                     Case "Property"
-                                        .myImportProperty(myradi, Nothing, myCollector)
+                                        .myImportProperty(myReader, Nothing, myCollector)
                                 End Select
                         End Select
-                        myradi.Skip()
+                        myReader.Skip()
 
                     End While
 
